@@ -1,0 +1,314 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Form_Poczta_SMTP_Ustawienia
+    Inherits System.Windows.Forms.Form
+
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form_Poczta_SMTP_Ustawienia))
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TextBox_SPN = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.NumericUpDown1 = New System.Windows.Forms.NumericUpDown()
+        Me.CheckBox_SSL = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Uwierzytelnienia_Klienta = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_ProstaWysylka = New System.Windows.Forms.CheckBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.TextBox_Login = New System.Windows.Forms.TextBox()
+        Me.TextBox_eMail = New System.Windows.Forms.TextBox()
+        Me.Label_Haslo = New System.Windows.Forms.Label()
+        Me.TextBox_Haslo = New System.Windows.Forms.TextBox()
+        Me.TextBox_Host = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label_Operator = New System.Windows.Forms.Label()
+        Me.Button_OK = New System.Windows.Forms.Button()
+        Me.Button_Zamknij = New System.Windows.Forms.Button()
+        Me.Label_Group = New System.Windows.Forms.Label()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel1.BackColor = System.Drawing.Color.Transparent
+        Me.TableLayoutPanel1.CellBorderStyle = System.Windows.Forms.TableLayoutPanelCellBorderStyle.InsetDouble
+        Me.TableLayoutPanel1.ColumnCount = 1
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.Panel1, 0, 0)
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(12, 12)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 286.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(371, 289)
+        Me.TableLayoutPanel1.TabIndex = 134
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.TextBox_SPN)
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.NumericUpDown1)
+        Me.Panel1.Controls.Add(Me.CheckBox_SSL)
+        Me.Panel1.Controls.Add(Me.CheckBox_Uwierzytelnienia_Klienta)
+        Me.Panel1.Controls.Add(Me.CheckBox_ProstaWysylka)
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.TextBox_Login)
+        Me.Panel1.Controls.Add(Me.TextBox_eMail)
+        Me.Panel1.Controls.Add(Me.Label_Haslo)
+        Me.Panel1.Controls.Add(Me.TextBox_Haslo)
+        Me.Panel1.Controls.Add(Me.TextBox_Host)
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.Label_Operator)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(6, 9)
+        Me.Panel1.Margin = New System.Windows.Forms.Padding(3, 6, 3, 3)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(359, 274)
+        Me.Panel1.TabIndex = 0
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Location = New System.Drawing.Point(15, 153)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(298, 13)
+        Me.Label4.TabIndex = 139
+        Me.Label4.Text = "Service Provider Name (SPN) (przykład: SMTPSVC/mail.example):" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        '
+        'TextBox_SPN
+        '
+        Me.TextBox_SPN.Location = New System.Drawing.Point(76, 169)
+        Me.TextBox_SPN.Name = "TextBox_SPN"
+        Me.TextBox_SPN.Size = New System.Drawing.Size(269, 20)
+        Me.TextBox_SPN.TabIndex = 138
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Location = New System.Drawing.Point(15, 243)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(29, 13)
+        Me.Label3.TabIndex = 137
+        Me.Label3.Text = "Port:"
+        '
+        'NumericUpDown1
+        '
+        Me.NumericUpDown1.Location = New System.Drawing.Point(50, 241)
+        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
+        Me.NumericUpDown1.Name = "NumericUpDown1"
+        Me.NumericUpDown1.Size = New System.Drawing.Size(61, 20)
+        Me.NumericUpDown1.TabIndex = 136
+        Me.NumericUpDown1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'CheckBox_SSL
+        '
+        Me.CheckBox_SSL.AutoSize = True
+        Me.CheckBox_SSL.Location = New System.Drawing.Point(18, 195)
+        Me.CheckBox_SSL.Name = "CheckBox_SSL"
+        Me.CheckBox_SSL.Size = New System.Drawing.Size(69, 17)
+        Me.CheckBox_SSL.TabIndex = 135
+        Me.CheckBox_SSL.Text = "Użyj SSL"
+        Me.CheckBox_SSL.UseVisualStyleBackColor = True
+        '
+        'CheckBox_Uwierzytelnienia_Klienta
+        '
+        Me.CheckBox_Uwierzytelnienia_Klienta.AutoSize = True
+        Me.CheckBox_Uwierzytelnienia_Klienta.Location = New System.Drawing.Point(18, 218)
+        Me.CheckBox_Uwierzytelnienia_Klienta.Name = "CheckBox_Uwierzytelnienia_Klienta"
+        Me.CheckBox_Uwierzytelnienia_Klienta.Size = New System.Drawing.Size(157, 17)
+        Me.CheckBox_Uwierzytelnienia_Klienta.TabIndex = 134
+        Me.CheckBox_Uwierzytelnienia_Klienta.Text = "Użyj uwierzytelnienia klienta"
+        Me.CheckBox_Uwierzytelnienia_Klienta.UseVisualStyleBackColor = True
+        '
+        'CheckBox_ProstaWysylka
+        '
+        Me.CheckBox_ProstaWysylka.AutoSize = True
+        Me.CheckBox_ProstaWysylka.Location = New System.Drawing.Point(18, 12)
+        Me.CheckBox_ProstaWysylka.Name = "CheckBox_ProstaWysylka"
+        Me.CheckBox_ProstaWysylka.Size = New System.Drawing.Size(293, 17)
+        Me.CheckBox_ProstaWysylka.TabIndex = 133
+        Me.CheckBox_ProstaWysylka.Text = "Nie używaj SMTP (wywołaj domyślny program pocztowy)"
+        Me.CheckBox_ProstaWysylka.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Location = New System.Drawing.Point(15, 49)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(35, 13)
+        Me.Label2.TabIndex = 132
+        Me.Label2.Text = "eMail:"
+        '
+        'TextBox_Login
+        '
+        Me.TextBox_Login.Location = New System.Drawing.Point(76, 72)
+        Me.TextBox_Login.Name = "TextBox_Login"
+        Me.TextBox_Login.Size = New System.Drawing.Size(269, 20)
+        Me.TextBox_Login.TabIndex = 2
+        '
+        'TextBox_eMail
+        '
+        Me.TextBox_eMail.Location = New System.Drawing.Point(76, 46)
+        Me.TextBox_eMail.Name = "TextBox_eMail"
+        Me.TextBox_eMail.Size = New System.Drawing.Size(269, 20)
+        Me.TextBox_eMail.TabIndex = 131
+        '
+        'Label_Haslo
+        '
+        Me.Label_Haslo.AutoSize = True
+        Me.Label_Haslo.BackColor = System.Drawing.Color.Transparent
+        Me.Label_Haslo.Location = New System.Drawing.Point(15, 101)
+        Me.Label_Haslo.Name = "Label_Haslo"
+        Me.Label_Haslo.Size = New System.Drawing.Size(39, 13)
+        Me.Label_Haslo.TabIndex = 128
+        Me.Label_Haslo.Text = "Hasło:"
+        '
+        'TextBox_Haslo
+        '
+        Me.TextBox_Haslo.Location = New System.Drawing.Point(76, 98)
+        Me.TextBox_Haslo.Name = "TextBox_Haslo"
+        Me.TextBox_Haslo.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TextBox_Haslo.Size = New System.Drawing.Size(269, 20)
+        Me.TextBox_Haslo.TabIndex = 1
+        '
+        'TextBox_Host
+        '
+        Me.TextBox_Host.Location = New System.Drawing.Point(76, 124)
+        Me.TextBox_Host.Name = "TextBox_Host"
+        Me.TextBox_Host.Size = New System.Drawing.Size(269, 20)
+        Me.TextBox_Host.TabIndex = 129
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(15, 127)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(35, 13)
+        Me.Label1.TabIndex = 130
+        Me.Label1.Text = "Host: "
+        '
+        'Label_Operator
+        '
+        Me.Label_Operator.AutoSize = True
+        Me.Label_Operator.BackColor = System.Drawing.Color.Transparent
+        Me.Label_Operator.Location = New System.Drawing.Point(15, 75)
+        Me.Label_Operator.Name = "Label_Operator"
+        Me.Label_Operator.Size = New System.Drawing.Size(36, 13)
+        Me.Label_Operator.TabIndex = 127
+        Me.Label_Operator.Text = "Login:"
+        '
+        'Button_OK
+        '
+        Me.Button_OK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_OK.BackgroundImage = CType(resources.GetObject("Button_OK.BackgroundImage"), System.Drawing.Image)
+        Me.Button_OK.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Button_OK.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.Button_OK.Image = CType(resources.GetObject("Button_OK.Image"), System.Drawing.Image)
+        Me.Button_OK.Location = New System.Drawing.Point(303, 309)
+        Me.Button_OK.Name = "Button_OK"
+        Me.Button_OK.Size = New System.Drawing.Size(37, 37)
+        Me.Button_OK.TabIndex = 131
+        Me.Button_OK.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.Button_OK.UseVisualStyleBackColor = True
+        '
+        'Button_Zamknij
+        '
+        Me.Button_Zamknij.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_Zamknij.BackgroundImage = CType(resources.GetObject("Button_Zamknij.BackgroundImage"), System.Drawing.Image)
+        Me.Button_Zamknij.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Button_Zamknij.FlatAppearance.BorderColor = System.Drawing.Color.Blue
+        Me.Button_Zamknij.Image = CType(resources.GetObject("Button_Zamknij.Image"), System.Drawing.Image)
+        Me.Button_Zamknij.Location = New System.Drawing.Point(346, 309)
+        Me.Button_Zamknij.Name = "Button_Zamknij"
+        Me.Button_Zamknij.Size = New System.Drawing.Size(37, 37)
+        Me.Button_Zamknij.TabIndex = 132
+        Me.Button_Zamknij.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.Button_Zamknij.UseVisualStyleBackColor = True
+        '
+        'Label_Group
+        '
+        Me.Label_Group.AutoSize = True
+        Me.Label_Group.BackColor = System.Drawing.Color.Transparent
+        Me.Label_Group.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
+        Me.Label_Group.ForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Label_Group.Location = New System.Drawing.Point(21, 7)
+        Me.Label_Group.Name = "Label_Group"
+        Me.Label_Group.Size = New System.Drawing.Size(171, 13)
+        Me.Label_Group.TabIndex = 135
+        Me.Label_Group.Text = "Dane konta eMail do wysyłki"
+        '
+        'Form_Poczta_SMTP_Ustawienia
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackgroundImage = My.Resources.Resources.Grad_niebieski_Jasny31
+        Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ClientSize = New System.Drawing.Size(395, 358)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Label_Group)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Controls.Add(Me.Button_OK)
+        Me.Controls.Add(Me.Button_Zamknij)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "Form_Poczta_SMTP_Ustawienia"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Ustawienia poczty SMTP"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Public WithEvents Button_OK As System.Windows.Forms.Button
+    Public WithEvents Button_Zamknij As System.Windows.Forms.Button
+    Private WithEvents Label1 As System.Windows.Forms.Label
+    Private WithEvents TextBox_Host As System.Windows.Forms.TextBox
+    Private WithEvents Label_Haslo As System.Windows.Forms.Label
+    Private WithEvents Label_Operator As System.Windows.Forms.Label
+    Private WithEvents TextBox_Haslo As System.Windows.Forms.TextBox
+    Private WithEvents TextBox_Login As System.Windows.Forms.TextBox
+    Private WithEvents Label2 As System.Windows.Forms.Label
+    Private WithEvents TextBox_eMail As System.Windows.Forms.TextBox
+    Public WithEvents Label_Group As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_ProstaWysylka As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_SSL As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Uwierzytelnienia_Klienta As System.Windows.Forms.CheckBox
+    Private WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Private WithEvents Label4 As System.Windows.Forms.Label
+    Private WithEvents TextBox_SPN As System.Windows.Forms.TextBox
+End Class
