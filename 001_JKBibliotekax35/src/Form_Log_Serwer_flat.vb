@@ -91,7 +91,7 @@ Public Class Form_Log_Serwer_flat
         Me.Close()
     End Sub
 
-    Private Sub RadioButton_WWW_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton_WWW_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_WWW.CheckedChanged
         GroupBox2.Enabled = RadioButton_WWW.Checked
         TextBox_LL.Enabled = Not RadioButton_WWW.Checked
     End Sub

@@ -19,7 +19,11 @@ Public Class Form_Poczta_SMTP_Ustawienia_flat
         End If
     End Sub
 
-    Private Sub Button_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Zamknij_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Zamknij.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_OK.Click
         Rejestr_Zapisz("SMTP_Wylaczone", CheckBox_ProstaWysylka.Checked, False)
         Rejestr_Zapisz("SMTP_eMail", TextBox_eMail.Text.Trim, False)
         Rejestr_Zapisz("SMTP_Login", TextBox_Login.Text.Trim, False)
@@ -35,7 +39,7 @@ Public Class Form_Poczta_SMTP_Ustawienia_flat
         Me.Close()
     End Sub
 
-    Private Sub CheckBox_ProstaWysylka_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_ProstaWysylka_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_ProstaWysylka.CheckedChanged
         If CheckBox_ProstaWysylka.Checked = True Then
             ' Clearing the fields here means a later OK saves empty SMTP details, and the password
             ' as only its date and time wrapper.

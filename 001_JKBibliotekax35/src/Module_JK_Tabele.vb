@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.IO
 
-Module Module_JK_Tabele
+Public Module Module_JK_Tabele
 
     Public Connection_Baza As SqlConnection
     Public Connection_Konfiguracja As SqlConnection
@@ -73,7 +73,7 @@ Module Module_JK_Tabele
         Return _Tabela
         '
     End Function
-    Public Function Tabela_Select(ByVal _select As String, ByVal _from As String, ByVal _filtr As String, ByVal _sortuj As String, ByVal _Czy_Konfiguracja As Boolean, Optional ByVal _proba_Nr As Integer = 0) As DataTable
+    Public Function Tabela_Select(ByVal _select As String, ByVal _from As String, ByVal _filtr As String, Optional ByVal _sortuj As String = "", Optional ByVal _Czy_Konfiguracja As Boolean = False, Optional ByVal _proba_Nr As Integer = 0) As DataTable
         '
         Dim _Tabela As DataTable = Nothing
         '
@@ -110,7 +110,7 @@ Module Module_JK_Tabele
         Return _Tabela
         '
     End Function
-    Public Function Tabela_WykonajPolecenie(ByVal TekstPolecenia As String, ByVal _Czy_Konfiguracja As Boolean, Optional ByVal _proba_Nr As Integer = 0) As Integer
+    Public Function Tabela_WykonajPolecenie(ByVal TekstPolecenia As String, Optional ByVal _Czy_Konfiguracja As Boolean = False, Optional ByVal _proba_Nr As Integer = 0) As Integer
         '
         Dim ShowRec As Integer
         '
@@ -145,7 +145,7 @@ Module Module_JK_Tabele
         Return ShowRec
         '
     End Function
-    Public Function Tabela_WykonajPolecenie_Scalar(ByVal TekstPolecenia As String, ByVal _Czy_Konfiguracja As Boolean, Optional ByVal _proba_Nr As Integer = 0) As Object
+    Public Function Tabela_WykonajPolecenie_Scalar(ByVal TekstPolecenia As String, Optional ByVal _Czy_Konfiguracja As Boolean = False, Optional ByVal _proba_Nr As Integer = 0) As Object
         '
 
         JK_Czy_Demo_DLL("Tabela_WykonajPolecenie_Scalar")
@@ -183,7 +183,7 @@ Module Module_JK_Tabele
         Return ShowRec
         '
     End Function
-    Public Function Tabela_WykonajPolecenie_ExecuteReader(ByVal TekstPolecenia As String, ByVal _Czy_Konfiguracja As Boolean, Optional ByVal _proba_Nr As Integer = 0) As Object
+    Public Function Tabela_WykonajPolecenie_ExecuteReader(ByVal TekstPolecenia As String, Optional ByVal _Czy_Konfiguracja As Boolean = False, Optional ByVal _proba_Nr As Integer = 0) As Object
         '
         JK_Czy_Demo_DLL("Tabela_WykonajPolecenie_ExecuteReader")
 

@@ -23,7 +23,7 @@ Partial Public Class Form_Zebra
             TSL_Status.Text = "Drukowanie..."
 
             '-------------------- odczyt wzoru etykiety ------------------------
-            Dim str As New IO.StreamReader(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString & IIf(InStrRev(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString, "\") = 1, "", "\") & Module_JK_Tabele.__OPT_Baza & "\" & ComboBox_Etykieta.Text)
+            Dim str As New IO.StreamReader(CStr(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString & IIf(InStrRev(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString, "\") = 1, "", "\") & Module_JK_Tabele.__OPT_Baza & "\" & ComboBox_Etykieta.Text))
             Dim wz As String = str.ReadToEnd
 
             '------------------------

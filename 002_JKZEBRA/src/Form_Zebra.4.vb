@@ -391,7 +391,7 @@ Partial Public Class Form_Zebra
 
 #End Region
 
-    Private Sub TSB_Konfiguracja_Click(sender As Object, e As EventArgs)
+    Private Sub TSB_Konfiguracja_Click(sender As Object, e As EventArgs) Handles TSB_Konfiguracja.Click
         Dim _agent As New JK_Bibliotekax_3_5.Form_Log_Serwer
         _agent.ShowDialog(Me)
         ' Settings changed in this dialog take effect only after the application is restarted.

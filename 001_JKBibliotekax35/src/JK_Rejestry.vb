@@ -1,0 +1,34 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' Settings of the application kept under HKEY_CURRENT_USER\Software\JK\(application name).
+''' Every value is stored as text; a missing value reads as "".
+''' </summary>
+Public Module JK_Rejestry
+
+    ''' <summary>
+    ''' _Czy_Wspolny = True uses the key shared by all applications instead of this one's.
+    ''' </summary>
+    Private Function Rejestr_Klucz(ByVal _Czy_Wspolny As Boolean) As RegistryKey
+        Return Registry.CurrentUser.CreateSubKey("Software\JK\" & IIf(_Czy_Wspolny, "Wspolne", My.Application.Info.AssemblyName))
+    End Function
+
+    Public Sub Rejestr_Zapisz(ByVal _Nazwa As Object, ByVal _Wartosc As Object, Optional ByVal _Czy_Wspolny As Boolean = False)
+        Using _Klucz As RegistryKey = Rejestr_Klucz(_Czy_Wspolny)
+            _Klucz.SetValue(_Nazwa.ToString, IIf(IsNothing(_Wartosc), "", _Wartosc).ToString)
+        End Using
+    End Sub
+
+    Public Function Rejestr_Odczytaj(ByVal _Nazwa As Object, Optional ByVal _Czy_Wspolny As Boolean = False) As Object
+        Using _Klucz As RegistryKey = Rejestr_Klucz(_Czy_Wspolny)
+            Return _Klucz.GetValue(_Nazwa.ToString, "").ToString
+        End Using
+    End Function
+
+    Public Function Rejestr_Czy_jest(ByVal _Nazwa As Object, Optional ByVal _Czy_Wspolny As Boolean = False) As Boolean
+        Using _Klucz As RegistryKey = Rejestr_Klucz(_Czy_Wspolny)
+            Return Not IsNothing(_Klucz.GetValue(_Nazwa.ToString))
+        End Using
+    End Function
+
+End Module
