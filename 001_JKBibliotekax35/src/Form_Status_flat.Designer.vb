@@ -34,6 +34,7 @@ Partial Class Form_Status_flat
         Me.DGV_Status = New System.Windows.Forms.DataGridView()
         Me.DGV_COLUMN_Godzina = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DGV_COLUMN_OPIS = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DGV_COLUMN_Status = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.RB_Ostrzezenia = New System.Windows.Forms.RadioButton()
@@ -180,7 +181,7 @@ Partial Class Form_Status_flat
         Me.DGV_Status.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.DGV_Status.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV_Status.ColumnHeadersVisible = False
-        Me.DGV_Status.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DGV_COLUMN_Godzina, Me.DGV_COLUMN_OPIS})
+        Me.DGV_Status.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DGV_COLUMN_Godzina, Me.DGV_COLUMN_OPIS, Me.DGV_COLUMN_Status})
         Me.DGV_Status.Location = New System.Drawing.Point(3, 3)
         Me.DGV_Status.Name = "DGV_Status"
         Me.DGV_Status.ReadOnly = True
@@ -197,6 +198,7 @@ Partial Class Form_Status_flat
         DataGridViewCellStyle1.Format = "T"
         DataGridViewCellStyle1.NullValue = Nothing
         Me.DGV_COLUMN_Godzina.DefaultCellStyle = DataGridViewCellStyle1
+        Me.DGV_COLUMN_Godzina.DataPropertyName = "STAT_Godzina"
         Me.DGV_COLUMN_Godzina.HeaderText = "Godzina"
         Me.DGV_COLUMN_Godzina.Name = "DGV_COLUMN_Godzina"
         Me.DGV_COLUMN_Godzina.ReadOnly = True
@@ -207,9 +209,16 @@ Partial Class Form_Status_flat
         Me.DGV_COLUMN_OPIS.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DGV_COLUMN_OPIS.DefaultCellStyle = DataGridViewCellStyle2
+        Me.DGV_COLUMN_OPIS.DataPropertyName = "STAT_Komunikat"
         Me.DGV_COLUMN_OPIS.HeaderText = "Opis"
         Me.DGV_COLUMN_OPIS.Name = "DGV_COLUMN_OPIS"
         Me.DGV_COLUMN_OPIS.ReadOnly = True
+        '
+        'DGV_COLUMN_Status
+        '
+        Me.DGV_COLUMN_Status.DataPropertyName = "STAT_Status"
+        Me.DGV_COLUMN_Status.Name = "DGV_COLUMN_Status"
+        Me.DGV_COLUMN_Status.Visible = False
         '
         'Label3
         '
@@ -349,4 +358,5 @@ Partial Class Form_Status_flat
     Friend WithEvents RB_Bledy As System.Windows.Forms.RadioButton
     Friend WithEvents DGV_COLUMN_Godzina As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGV_COLUMN_OPIS As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DGV_COLUMN_Status As System.Windows.Forms.DataGridViewTextBoxColumn
 End Class

@@ -76,7 +76,7 @@ Public Module Module_JK_Update
     ''' </summary>
     Public Sub JK_Update_Start(ByVal _Czy_Cicho As Boolean, ByVal _Button As Object)
         Dim _Miejsce As String = Miejsce_Aktualizacji()
-        Dim _Plik As String = IO.Path.GetFileName(Reflection.Assembly.GetEntryAssembly.Location)
+        Dim _Plik As String = My.Application.Info.AssemblyName & ".exe"
         Dim _Nowsza As Version = Nothing
         Try
             If Czy_FTP(_Miejsce) Then

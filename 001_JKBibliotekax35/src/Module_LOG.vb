@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Microsoft.VisualBasic.Strings
-Module Module_LOG
+Public Module Module_LOG
 
 #Region "002 DLL PLIK LOG"
 
@@ -24,6 +24,8 @@ Module Module_LOG
             writeFileLOG.Close()
         Catch ex As Exception
         End Try
+        ' The next line logged opens the file again.
+        writeFileLOG_Data = ""
     End Sub
 
 

@@ -98,7 +98,8 @@ Public Module Dialekt
         s = Regex.Replace(s, "OBJECT_ID\s*\(\s*" & ChrW(1) & "(\d+)" & ChrW(2) & "\s*\)", Function(m) Literal(Regex.Replace(_Lit(CInt(m.Groups(1).Value)).Trim("'"c), "^\[?dbo\]?\.|\[|\]", "", Opcje), _Lit), Opcje)
         s = Regex.Replace(s, "\bsys\.objects\b", "(SELECT name AS object_id, name, 'U' AS type FROM sqlite_master WHERE type = 'table' UNION ALL SELECT name, name, 'IF' FROM __functions) AS objects", Opcje)
 
-        ' [names]; the types of CREATE TABLE keep no brackets.
+        ' CDN. and dbo. prefixes; [names]; the types of CREATE TABLE keep no brackets.
+        s = Regex.Replace(s, "\[?\b(CDN|dbo)\b\]?\.", "", Opcje)
         s = Regex.Replace(s, "\[(int|bigint|nvarchar|varchar|datetime|bit|float|decimal|ntext|nchar|money)\]", "$1", Opcje)
         s = Regex.Replace(s, "\[([^\]]+)\]", """$1""")
         s = Regex.Replace(s, "\bint\s+IDENTITY\s*\(\s*1\s*,\s*1\s*\)\s+NOT\s+NULL", "INTEGER PRIMARY KEY AUTOINCREMENT", Opcje)
@@ -106,8 +107,6 @@ Public Module Dialekt
         s = Regex.Replace(s, "\)\s*ON\s+""PRIMARY""", ")", Opcje)
         s = Regex.Replace(s, "nvarchar\s*\(\s*max\s*\)", "TEXT", Opcje)
 
-        ' CDN. and dbo. prefixes.
-        s = Regex.Replace(s, "\b(CDN|dbo)\.", "", Opcje)
 
         ' Table functions: the call becomes the function's SELECT. Literal arguments are put in
         ' place; others come in through a one-row table __p, so they are read in the caller's scope.
