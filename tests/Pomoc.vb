@@ -62,8 +62,11 @@ Public Module Pomoc
                 Komunikaty.Add(k.Text & ": " & k.Label_Tekst.Text)
                 Dim _Nr As Integer = If(Przycisk Is Nothing, If(k.AcceptButton Is k.Button_1, 1, 2), Przycisk(k))
                 If _Nr = 1 Then k.Button_1.PerformClick() Else k.Button_2.PerformClick()
-            ElseIf f.Modal AndAlso Dialog IsNot Nothing AndAlso Dialog(f) Then
+            ElseIf f.Modal AndAlso Dialog IsNot Nothing Then
+                ' Answered after this tick returns, so the timer keeps ticking for the dialogs that
+                ' the answer opens in turn.
                 _Obsluzone.Add(f)
+                f.BeginInvoke(New Action(Sub() If Not Dialog(f) Then _Obsluzone.Remove(f)))
             End If
         Next
     End Sub

@@ -46,6 +46,9 @@ Partial Public Class Form_Zebra
 
         '»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»
 
+        ' Connects first, so the templates listed are those of the company chosen.
+        polaczenie()
+
         ComboBox_Etykieta.Items.Clear()
         Try
             Dim Tablica() As String
@@ -65,9 +68,8 @@ Partial Public Class Form_Zebra
                 If Pom <= _Licencja_WersjaNr Or _
                 Pom = 1 And _Licencja_WersjaNr = 0 Then
 
-                    ' LastIndexOf is 0-based and Mid is 1-based, hence +2. For "C:\a\x.txt" the
-                    ' last "\" is at index 4 and Mid from 6 gives "x.txt", extension kept.
-                    ComboBox_Etykieta.Items.Add(Mid(Element, Element.LastIndexOf("\") + 2))
+                    ' The file name with its extension: "C:\a\x.txt" gives "x.txt".
+                    ComboBox_Etykieta.Items.Add(IO.Path.GetFileName(Element))
 
                 End If
 
@@ -87,8 +89,6 @@ Partial Public Class Form_Zebra
 
         End If
         '»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»
-
-        polaczenie()
 
         '»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»
         demo = _Czy_Wersja_Demo
@@ -129,7 +129,7 @@ Partial Public Class Form_Zebra
             Rejestr_Zapisz("Serwer_Baza", _Serwer_Baza, False)
 
             ' __OPT_Baza also names the label template subfolder read in Pom__Load.
-            __OPT_Baza = Replace(_Serwer_Baza_Akronim, "CDN_", "")
+            __OPT_Baza = Replace(_Serwer_Baza, "CDN_", "")
             '--------------------------------------------------------------------
             Dim Connection_String As String
             '======================================================================

@@ -40,7 +40,8 @@ Public Class Silnik
             If Not _Bazy.ContainsKey(katalog) Then
                 Dim c As New SqliteConnection("Data Source=" & Path.Combine(_Folder, katalog & ".db"))
                 c.Open()
-                Using k As New SqliteCommand("CREATE TABLE IF NOT EXISTS __functions (name TEXT PRIMARY KEY, params TEXT, body TEXT)", c)
+                ' Result columns are named as the query writes them, as SQL Server names them.
+                Using k As New SqliteCommand("PRAGMA short_column_names = OFF; PRAGMA full_column_names = OFF; CREATE TABLE IF NOT EXISTS __functions (name TEXT PRIMARY KEY, params TEXT, body TEXT)", c)
                     k.ExecuteNonQuery()
                 End Using
                 _Bazy(katalog) = c
@@ -107,7 +108,7 @@ Public Class Silnik
         w.Kolumny = New List(Of String) : w.Typy = New List(Of TypKolumny)
         Using r = k.ExecuteReader
             For i As Integer = 0 To r.FieldCount - 1
-                w.Kolumny.Add(r.GetName(i))
+                w.Kolumny.Add(Regex.Replace(r.GetName(i), "^[\w""]+\.""?(\w+)""?$", "$1"))
             Next
             While r.Read
                 Dim _Wiersz(r.FieldCount - 1) As Object
