@@ -273,4 +273,66 @@ Public Class BibliotekaTesty
         Assert.Matches("^localhost ; \d{4}-\d\d-\d\d \d\d:\d\d:\d\d:\d{3} ; pierwsza linia", File.ReadAllText(_Plik))
     End Sub
 
+    <Fact>
+    Public Sub L9_Ustal_Connection_laczy_tworzy_tabele_i_zostaje_w_demo()
+        SerwerSQL()
+        Konfiguracja()
+        Dim _Forma As New Form
+        Dim _Wynik As Object = Nothing
+        UI(Sub() Ustal_Connection_HASP(_Forma, "1234", "1234563218", "Firma", "2099-12-31", "2099-12-31", "PRO", 99))
+        Assert.True(_Forma.Tag)
+        Assert.True(_Czy_Wersja_Demo)
+        Assert.Equal(0, _Licencja_WersjaNr)
+        Assert.Empty(Komunikaty)
+        UI(Sub() _Wynik = Tabela_Select("name", "sys.objects", "type = 'U' and name like 'JK_%'", "name"))
+        Assert.Equal({"JK_Komunikaty", "JK_Nakladki", "JK_STAT"}, CType(_Wynik, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        Assert.Contains("JKBibliotekax35;1.0.0.0;", File.ReadAllText(Path.Combine(Rejestr_Odczytaj("Serwer_Lokalny"), "JK_Uzycie_Aplikacji.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Sprawdz_Wersje_dodaje_podnosi_i_odrzuca_nowsza()
+        SerwerSQL()
+        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        UI(Sub() Tabeal_CDN_JK_Nakladki())
+        Dim _Wersja = Function() Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM JK_Nakladki WHERE JK_Nakladki_Nazwa = 'JKBibliotekax35'")
+        UI(Sub() Assert.True(Module_JK_Update.Sprawdz_Wersje()))
+        UI(Sub() Assert.Equal("1.0.0.0", _Wersja()))
+        UI(Sub() Tabela_WykonajPolecenie("UPDATE JK_Nakladki SET JK_Nakladki_Wersja = '0.9.0.0'"))
+        UI(Sub() Assert.True(Module_JK_Update.Sprawdz_Wersje()))
+        UI(Sub() Assert.Equal("1.0.0.0", _Wersja()))
+        Assert.Empty(Komunikaty)
+        UI(Sub() Tabela_WykonajPolecenie("UPDATE JK_Nakladki SET JK_Nakladki_Wersja = '1.2.0.0'"))
+        UI(Sub() Assert.False(Module_JK_Update.Sprawdz_Wersje()))
+        Assert.Contains("jest starsza niż wersja 1.2.0.0", Komunikaty.Single)
+    End Sub
+
+    <Fact>
+    Public Sub Sprawdz_Komunikaty_pokazuje_nieprzeczytany_raz()
+        SerwerSQL()
+        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        UI(Sub() Tabeal_Komunikaty())
+        UI(Sub() Tabela_WykonajPolecenie("INSERT INTO JK_Komunikaty (JK_Komunikaty_Aplikacja, JK_Komunikaty_Stanowisko, JK_Komunikaty_Data, JK_Komunikaty_Komunikat, JK_Komunikaty_Status) VALUES " &
+                                         "('JKBibliotekax35', '', getdate(), 'Dla wszystkich', 0), ('JKBibliotekax35', 'inny', getdate(), 'Dla innego', 0), ('Inna', '', getdate(), 'Inna aplikacja', 0)"))
+        UI(Sub() Module_JK_Update.Sprawdz_Komunikaty())
+        UI(Sub() Module_JK_Update.Sprawdz_Komunikaty())
+        Assert.Equal({"Komunikat: Dla wszystkich"}, Komunikaty)
+    End Sub
+
+    <Fact>
+    Public Sub JK_Update_Start_znajduje_tylko_nowsza_wersje()
+        Dim _Folder As String = Folder()
+        Rejestr_Zapisz("Serwer_Rodzaj_Aktualizacji", True)
+        Rejestr_Zapisz("Serwer_Lokalny", _Folder)
+        Dim _Plik As String = Path.Combine(_Folder, "JKBibliotekax35.exe")
+        File.Copy(GetType(Form_Pusta).Assembly.Location, _Plik)
+        Dim _Przycisk As New Button With {.Visible = False}
+        UI(Sub() Module_JK_Update.JK_Update_Start(True, _Przycisk))
+        Assert.False(_Przycisk.Visible)
+        File.Copy(GetType(FactAttribute).Assembly.Location, _Plik, True)
+        UI(Sub() Module_JK_Update.JK_Update_Start(True, _Przycisk))
+        Assert.True(_Przycisk.Visible)
+        UI(Sub() Module_JK_Update.JK_Update_Start(True, Nothing))
+        Assert.Contains("Jest nowsza wersja programu: 2.9.3.0", Komunikaty.Single)
+    End Sub
+
 End Class

@@ -203,6 +203,16 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
+    Public Sub Zawijanie_srodkowanie_nazwy_i_podzial_ceny()
+        Directory.CreateDirectory(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1"))
+        File.WriteAllText(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1", "JK_ZEBRA.txt"), "@@n@@|@@n2@@|@@n3@@|@@cb@@@@gb@@|@@cn@@@@gn@@#")
+        Start()
+        Wybierz_Dokument(1)
+        UI(Sub() _Forma.Button_Drukuj.PerformClick())
+        Assert.Equal("Ser zolty|  Gouda| plastry|12.50|11.90#", Drukarka())
+    End Sub
+
+    <Fact>
     Public Sub Z6_za_dlugi_wyraz_i_brak_wzoru()
         Rejestr_Zapisz("Ile znaków w lini", "5")
         Start()
