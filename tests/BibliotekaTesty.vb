@@ -56,8 +56,7 @@ Public Class BibliotekaTesty
 
     <Fact>
     Public Sub Timeout_jest_ponawiany_a_inny_blad_nie()
-        SerwerSQL()
-        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        Polacz()
         UI(Sub() Tabela_Select("*", "TIMEOUT", ""))
         Assert.Equal(6, Komunikaty.Count)
         Komunikaty.Clear()
@@ -79,8 +78,7 @@ Public Class BibliotekaTesty
 
     <Fact>
     Public Sub Tabela_Insert_P1_i_Sprawdz_Tabele()
-        SerwerSQL()
-        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        Polacz()
         UI(Sub() Tabeal_STAT())
         Dim _Id1, _Id2 As Object
         UI(Sub()
@@ -158,21 +156,6 @@ Public Class BibliotekaTesty
         Assert.Equal("/tmp/aktualizacje", Rejestr_Odczytaj("Serwer_Lokalny"))
     End Sub
 
-    Private Sub Ustawienia_SMTP(ByVal f As Form)
-        f.Show()
-        Assert.True(Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked)
-        Assert.False(Kontrolka(Of TextBox)(f, "TextBox_Host").Enabled)
-        Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked = False
-        Kontrolka(Of TextBox)(f, "TextBox_Host").Text = "127.0.0.1"
-        Kontrolka(Of TextBox)(f, "TextBox_eMail").Text = "nadawca@example.com"
-        Kontrolka(Of TextBox)(f, "TextBox_Login").Text = "uzytkownik"
-        Kontrolka(Of TextBox)(f, "TextBox_Haslo").Text = "tajne hasło"
-        Kontrolka(Of CheckBox)(f, "CheckBox_Uwierzytelnienia_Klienta").Checked = True
-        Kontrolka(Of NumericUpDown)(f, "NumericUpDown1").Value = Port
-        Kontrolka(Of Button)(f, "Button_OK").PerformClick()
-        Assert.False(f.Visible)
-    End Sub
-
     Private Sub Sprawdz_Ustawienia_SMTP(ByVal f As Form)
         f.Show()
         Assert.False(Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked)
@@ -225,8 +208,7 @@ Public Class BibliotekaTesty
         Wyczysc()
         _Czy_Jest_SQL = sql
         If sql Then
-            SerwerSQL()
-            UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+            Polacz()
             UI(Sub() Tabeal_STAT())
         End If
         UI(Sub()
@@ -291,8 +273,7 @@ Public Class BibliotekaTesty
 
     <Fact>
     Public Sub Sprawdz_Wersje_dodaje_podnosi_i_odrzuca_nowsza()
-        SerwerSQL()
-        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        Polacz()
         UI(Sub() Tabeal_CDN_JK_Nakladki())
         Dim _Wersja = Function() Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM JK_Nakladki WHERE JK_Nakladki_Nazwa = 'JKBibliotekax35'")
         UI(Sub() Assert.True(Module_JK_Update.Sprawdz_Wersje()))
@@ -308,8 +289,7 @@ Public Class BibliotekaTesty
 
     <Fact>
     Public Sub Sprawdz_Komunikaty_pokazuje_nieprzeczytany_raz()
-        SerwerSQL()
-        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+        Polacz()
         UI(Sub() Tabeal_Komunikaty())
         UI(Sub() Tabela_WykonajPolecenie("INSERT INTO JK_Komunikaty (JK_Komunikaty_Aplikacja, JK_Komunikaty_Stanowisko, JK_Komunikaty_Data, JK_Komunikaty_Komunikat, JK_Komunikaty_Status) VALUES " &
                                          "('JKBibliotekax35', '', getdate(), 'Dla wszystkich', 0), ('JKBibliotekax35', 'inny', getdate(), 'Dla innego', 0), ('Inna', '', getdate(), 'Inna aplikacja', 0)"))

@@ -66,22 +66,6 @@ Public Class PocztaTesty
         Return l
     End Function
 
-    Private Sub Ustawienia()
-        UI(Sub()
-               Using f As New Form_Poczta_SMTP_Ustawienia
-                   f.Show()
-                   Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked = False
-                   Kontrolka(Of TextBox)(f, "TextBox_Host").Text = "127.0.0.1"
-                   Kontrolka(Of TextBox)(f, "TextBox_eMail").Text = "nadawca@example.com"
-                   Kontrolka(Of TextBox)(f, "TextBox_Login").Text = "uzytkownik"
-                   Kontrolka(Of TextBox)(f, "TextBox_Haslo").Text = "tajne"
-                   Kontrolka(Of CheckBox)(f, "CheckBox_Uwierzytelnienia_Klienta").Checked = True
-                   Kontrolka(Of NumericUpDown)(f, "NumericUpDown1").Value = Port
-                   Kontrolka(Of Button)(f, "Button_OK").PerformClick()
-               End Using
-           End Sub)
-    End Sub
-
     Private Sub Czekaj()
         For i As Integer = 1 To 50
             If _Dane.Length > 0 Then Exit For
@@ -92,10 +76,10 @@ Public Class PocztaTesty
     <Fact>
     Public Sub L12_poczta_przez_zapisane_ustawienia_SMTP()
         Sluchacz()
-        Ustawienia()
+        UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         UI(Sub() JK_Wyslij_Poczte("odbiorca@example.com", "Temat próby", "Pierwsza linia" & JK_Poczta_CrLF() & "druga", True))
         Czekaj()
-        Assert.Equal(("uzytkownik", "tajne"), (_Login, _Haslo))
+        Assert.Equal(("uzytkownik", "tajne hasło"), (_Login, _Haslo))
         Assert.Contains("nadawca@example.com", _Od)
         Assert.Contains("odbiorca@example.com", _Do)
         Assert.Contains("Pierwsza linia" & vbLf & "druga", _Dane)
@@ -105,7 +89,7 @@ Public Class PocztaTesty
     <Fact>
     Public Sub L6_status_wysylany_poczta()
         Sluchacz()
-        Ustawienia()
+        UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         _Czy_Jest_SQL = False
         UI(Sub()
                Using f As New Form_Status_flat
@@ -123,7 +107,7 @@ Public Class PocztaTesty
     <Fact>
     Public Sub L12_odmowa_polaczenia_konczy_sie_komunikatem()
         Sluchacz().Stop()
-        Ustawienia()
+        UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         UI(Sub() JK_Wyslij_Poczte("odbiorca@example.com", "Temat", "Treść", True))
         Assert.Contains("Wysłanie wiadomości NIE powiodło się", Komunikaty.Single)
     End Sub

@@ -82,9 +82,9 @@ Public Module Pomoc
         Return f
     End Function
 
-    ''' <summary>Empties the registry of the applications, the dialog answers and the module state.</summary>
+    ''' <summary>Empties the registry of the tests (the library's key), the dialog answers and the module state.</summary>
     Public Sub Wyczysc()
-        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\JK", False)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\JK\JKBibliotekax35", False)
         Komunikaty.Clear()
         Przycisk = Nothing
         Dialog = Nothing
@@ -113,6 +113,12 @@ Public Module Pomoc
         Return Port
     End Function
 
+    ''' <summary>The stand-in started and connected to as the settings dialog's test connects.</summary>
+    Public Sub Polacz()
+        SerwerSQL()
+        UI(Sub() Ustal_Connection_TEST("127.0.0.1," & Port, False, "sa", "haslo", "CDN_Firma1", "CDN_KNF_Konfiguracja", False, "Firma1"))
+    End Sub
+
     ''' <summary>
     ''' A saved, working configuration: the SQL login of the stand-in, this program's version, the
     ''' licence terms accepted, updates from a local folder, and JKZEBRA's parameters (templates and
@@ -134,6 +140,22 @@ Public Module Pomoc
         For Each w In _Wartosci
             Rejestr_Zapisz(w.Key, w.Value, False)
         Next
+    End Sub
+
+    ''' <summary>SMTP settings entered in the dialog f (first use) and saved with OK, the port from Port.</summary>
+    Public Sub Ustawienia_SMTP(ByVal f As Form)
+        f.Show()
+        Assert.True(Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked)
+        Assert.False(Kontrolka(Of TextBox)(f, "TextBox_Host").Enabled)
+        Kontrolka(Of CheckBox)(f, "CheckBox_ProstaWysylka").Checked = False
+        Kontrolka(Of TextBox)(f, "TextBox_Host").Text = "127.0.0.1"
+        Kontrolka(Of TextBox)(f, "TextBox_eMail").Text = "nadawca@example.com"
+        Kontrolka(Of TextBox)(f, "TextBox_Login").Text = "uzytkownik"
+        Kontrolka(Of TextBox)(f, "TextBox_Haslo").Text = "tajne hasło"
+        Kontrolka(Of CheckBox)(f, "CheckBox_Uwierzytelnienia_Klienta").Checked = True
+        Kontrolka(Of NumericUpDown)(f, "NumericUpDown1").Value = Port
+        Kontrolka(Of Button)(f, "Button_OK").PerformClick()
+        Assert.False(f.Visible)
     End Sub
 
 End Module
