@@ -81,8 +81,10 @@ Public Module Module_JK_Update
         Try
             If Czy_FTP(_Miejsce) Then
                 Dim _Temp As String = IO.Path.GetTempFileName
-                Using _Klient As New Net.WebClient
-                    _Klient.DownloadFile(_Miejsce & _Plik, _Temp)
+                Dim _Zadanie As Net.FtpWebRequest = Net.WebRequest.Create(_Miejsce & _Plik)
+                _Zadanie.Timeout = 5000
+                Using _Odpowiedz As Net.WebResponse = _Zadanie.GetResponse, _Zapis As IO.Stream = IO.File.Create(_Temp)
+                    _Odpowiedz.GetResponseStream.CopyTo(_Zapis)
                 End Using
                 _Nowsza = Reflection.AssemblyName.GetAssemblyName(_Temp).Version
             ElseIf IO.File.Exists(_Miejsce & _Plik) Then
