@@ -133,6 +133,15 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
+    Public Sub Z3_kod_EAN_z_atrybutu()
+        Rejestr_Zapisz("Kod EAN z atrybutu", "Tak")
+        Start()
+        Wybierz_Dokument(0)
+        Assert.Equal({"MLEKO"}, Kolumna(_Forma.DGV_Elem, "DGV_Elem_Kod"))
+        Assert.Equal({"2000000000015"}, Kolumna(_Forma.DGV_Elem, "DGV_Elem_EAN"))
+    End Sub
+
+    <Fact>
     Public Sub Z4_cennik_ze_stanem_magazynu()
         Start()
         UI(Sub()

@@ -46,9 +46,11 @@ INSERT INTO CDN.TraElem VALUES (5, 4, 1, 1, 'Mleko UHT 3,2% karton 1l', 'MLEKO',
 CREATE TABLE CDN.DefAtrybuty (DeA_DeAId int PRIMARY KEY, DeA_Kod nvarchar(20), DeA_Typ int, DeA_Format int);
 INSERT INTO CDN.DefAtrybuty VALUES (1, 'KRAJ', 1, 1);
 INSERT INTO CDN.DefAtrybuty VALUES (2, 'WAZNOSC', 1, 4);
+INSERT INTO CDN.DefAtrybuty VALUES (3, 'ATR_EAN', 1, 1);
 CREATE TABLE CDN.TwrAtrybuty (TwA_TwrId int, TwA_DeAId int, TwA_WartoscTxt nvarchar(100));
 INSERT INTO CDN.TwrAtrybuty VALUES (1, 1, 'Polska');
 INSERT INTO CDN.TwrAtrybuty VALUES (1, 2, '80000');
+INSERT INTO CDN.TwrAtrybuty VALUES (1, 3, '2000000000015');
 CREATE TABLE CDN.TraElemAtr (TrA_TrEId int, TrA_DeAId int, TrA_Wartosc nvarchar(100));
 INSERT INTO CDN.TraElemAtr VALUES (1, 1, 'Polska');
 INSERT INTO CDN.TraElemAtr VALUES (2, 1, 'Węgry')
