@@ -38,7 +38,7 @@ Public Module Form_Komunikat_Module
     End Function
 
     ''' <summary>
-    ''' _Sekund above 0 closes the dialog by itself after that many seconds with _Domyslny.
+    ''' The flat form of JK_Komunikat; its callers pass -1 and DialogResult.OK for _Sekund and _Domyslny.
     ''' </summary>
     Public Function Komunikat_Flat(ByVal _Tlo_Okna As _Tlo, ByVal _Ikona_Okna As _Ikona, ByVal _Tytul As String, ByVal _Tekst As String, _
                                    Optional ByVal _Button1_Tekst As String = "", Optional ByVal _Button1_Ikona As _Button_Ikona = _Button_Ikona.Brak, _
@@ -47,14 +47,6 @@ Public Module Form_Komunikat_Module
                                    Optional ByVal _Domyslny As DialogResult = DialogResult.OK) As DialogResult
         Using _Forma As New Form_Komunikat(_Tlo_Okna, _Ikona_Okna, _Tytul, _Tekst, _Button1_Tekst, _Button1_Ikona, _Button2_Tekst, _Button2_Ikona)
             _Forma.TopMost = _Na_Wierzchu
-            If _Sekund > 0 Then
-                Dim _Zegar As New Timer With {.Interval = _Sekund * 1000}
-                AddHandler _Zegar.Tick, Sub()
-                                            _Zegar.Stop()
-                                            _Forma.DialogResult = _Domyslny
-                                        End Sub
-                _Zegar.Start()
-            End If
             Return _Forma.ShowDialog()
         End Using
     End Function

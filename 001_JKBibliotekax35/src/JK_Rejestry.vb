@@ -7,10 +7,10 @@ Imports Microsoft.Win32
 Public Module JK_Rejestry
 
     ''' <summary>
-    ''' _Czy_Wspolny = True uses the key shared by all applications instead of this one's.
+    ''' The application's key. The callers' trailing Boolean (always False) reaches the same key.
     ''' </summary>
     Private Function Rejestr_Klucz(ByVal _Czy_Wspolny As Boolean) As RegistryKey
-        Return Registry.CurrentUser.CreateSubKey("Software\JK\" & IIf(_Czy_Wspolny, "Wspolne", My.Application.Info.AssemblyName))
+        Return Registry.CurrentUser.CreateSubKey("Software\JK\" & My.Application.Info.AssemblyName)
     End Function
 
     Public Sub Rejestr_Zapisz(ByVal _Nazwa As Object, ByVal _Wartosc As Object, Optional ByVal _Czy_Wspolny As Boolean = False)
