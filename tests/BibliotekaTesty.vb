@@ -121,13 +121,18 @@ Public Class BibliotekaTesty
                    _Test.PerformClick()
                    Assert.False(_Zapisz.Enabled)
                    Kontrolka(Of TextBox)(f, "TextBox_Haslo").Text = "haslo"
+                   Kontrolka(Of TextBox)(f, "TextBox_Baza").Text = "CDN_Firma9"
+                   _Test.PerformClick()
+                   Assert.False(_Zapisz.Enabled)
+                   Kontrolka(Of TextBox)(f, "TextBox_Baza").Text = "CDN_Firma1"
                    _Test.PerformClick()
                    Assert.True(_Zapisz.Enabled)
                    Kontrolka(Of DataGridView)(f, "DGV_Dodatkowe").Rows(0).Cells("DGV_Dodatkowe_Wartosc").Value = "Hurtowa"
                    _Zapisz.PerformClick()
                End Using
            End Sub)
-        Assert.Equal(2, Komunikaty.Count)
+        Assert.Equal(3, Komunikaty.Count)
+        Assert.Contains("Cannot open database ""CDN_Firma9""", String.Join("#", Komunikaty))
         Assert.Equal("haslo", JK_Kr(Rejestr_Odczytaj("Serwer_Haslo"), False))
         Assert.Equal("Hurtowa", Rejestr_Odczytaj("Cena do wydruku"))
         UI(Sub()

@@ -186,7 +186,7 @@ Public Class ZebraTesty
         Assert.Contains("^FDkarton 1l^FS", _Etykieta)
         Assert.Contains("^FDMleko laciate^FS", _Etykieta)
         Assert.Contains("^FD3.^FS^FO120,150^A0N,30,30^FD49 zl^FS", _Etykieta)
-        Assert.Contains("netto 3,32 zl, cennik 2,8 zl", _Etykieta.Replace("3.32", "3,32").Replace("2.8 ", "2,8 "))
+        Assert.Contains("netto 3,32 zl, cennik 2,80 zl", _Etykieta.Replace(".", ","))
         Assert.Contains("^FDMLEKO kat. KAT-1^FS", _Etykieta)
         Assert.Contains("^FDPZ/1/2025 ", _Etykieta)
         Assert.Contains("ODBIORCA Sklep Zolw sp. z o.o.^FS", _Etykieta)
@@ -214,11 +214,11 @@ Public Class ZebraTesty
     <Fact>
     Public Sub Zawijanie_srodkowanie_nazwy_i_podzial_ceny()
         Directory.CreateDirectory(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1"))
-        File.WriteAllText(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1", "JK_ZEBRA.txt"), "@@n@@|@@n2@@|@@n3@@|@@cb@@@@gb@@|@@cn@@@@gn@@#")
+        File.WriteAllText(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1", "JK_ZEBRA.txt"), "@@n@@|@@n2@@|@@n3@@|@@cb@@@@gb@@|@@cn@@@@gn@@|@@cd@@|@@gd@@#")
         Start()
         Wybierz_Dokument(1)
         UI(Sub() _Forma.Button_Drukuj.PerformClick())
-        Assert.Equal("Ser zolty|  Gouda| plastry|12.50|11.90#", Drukarka())
+        Assert.Equal("Ser zolty|  Gouda| plastry|1.15|1.10|6.|10#", Drukarka())
     End Sub
 
     <Fact>
@@ -265,6 +265,16 @@ Public Class ZebraTesty
         Assert.Equal("CDN_Firma1", Rejestr_Odczytaj("Serwer_Baza"))
         Assert.Equal("CDN_Firma1", Connection_Baza.Database)
         Assert.Equal("JK_ZEBRA.txt", K(Of ComboBox)("ComboBox_Etykieta").Text)
+        UI(Sub()
+               K(Of RadioButton)("RB_Cennik").Checked = True
+               K(Of RadioButton)("RB_Ilosc_Dost").Checked = True
+           End Sub)
+        Assert.Equal({"7", "0", "4", "0"}, Kolumna(_Forma.DGV_Elem, "DGV_Elem_Etykiet"))
+        Dispose()
+        Komunikaty.Clear()
+        Start()
+        Assert.Equal("JK_ZEBRA.txt", K(Of ComboBox)("ComboBox_Etykieta").Text)
+        Assert.DoesNotContain(Komunikaty, Function(k) k.Contains("Brak w"))
     End Sub
 
     <Fact>

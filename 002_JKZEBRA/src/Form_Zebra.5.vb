@@ -130,6 +130,7 @@ Partial Public Class Form_Zebra
 
             ' __OPT_Baza also names the label template subfolder read in Pom__Load.
             __OPT_Baza = Replace(_Serwer_Baza, "CDN_", "")
+            Rejestr_Zapisz("Serwer_Baza_Akronim", __OPT_Baza, False)
             '--------------------------------------------------------------------
             Dim Connection_String As String
             '======================================================================
@@ -146,6 +147,8 @@ Partial Public Class Form_Zebra
             Tabela_WykonajPolecenie_Baza_Command.Connection = Connection_Baza
             Tabela_WykonajPolecenie_Baza_Command.CommandTimeout = 15 'czas w sekundach
             Tabela_WykonajPolecenie_Baza_Command.CommandType = CommandType.Text
+
+            Funkcje_SQL()
 
             JK_Licencja(True, False)
 

@@ -205,6 +205,12 @@ Public Class Sesja
             _t.Done(2, 0, 0)
             Return _t.ToArray
         End If
+        ' As SQL Server, a login to a database that has no data file is refused.
+        If _Baza <> "" AndAlso Not _Serwer.Silnik.CzyJest(_Baza) Then
+            _t.Blad(4060, "Cannot open database """ & _Baza & """ requested by the login. The login failed.", 11)
+            _t.Done(2, 0, 0)
+            Return _t.ToArray
+        End If
         _t.EnvChange(1, _Katalog, "master")
         _t.EnvChange(4, ROZMIAR_PAKIETU.ToString, ROZMIAR_PAKIETU.ToString)
         _t.EnvChangeCollation()
@@ -404,6 +410,7 @@ Public Class Tokeny
                     Case TypKolumny.BigInt : _w.Write(New Byte() {&H26, 8})
                     Case TypKolumny.Bit : _w.Write(New Byte() {&H68, 1})
                     Case TypKolumny.Float : _w.Write(New Byte() {&H6D, 8})
+                    Case TypKolumny.Decimal : _w.Write(New Byte() {&H6A, 17, 38, CByte(w.Skale(i))})
                     Case TypKolumny.DateTime : _w.Write(New Byte() {&H6F, 8})
                     Case Else : _w.Write(CByte(&HE7)) : _w.Write(CUShort(&HFFFF)) : _w.Write(Kolacja)
                 End Select
@@ -412,20 +419,29 @@ Public Class Tokeny
             For Each _Wiersz As Object() In w.Wiersze
                 _w.Write(CByte(&HD1))
                 For i As Integer = 0 To _Wiersz.Length - 1
-                    Wartosc(w.Typy(i), _Wiersz(i))
+                    Wartosc(w.Typy(i), _Wiersz(i), w.Skale(i))
                 Next
             Next
             Done(&H10 Or _Dalej, &HC1, w.Wiersze.Count, tokenDone)
         End If
     End Sub
 
-    Private Sub Wartosc(ByVal typ As TypKolumny, ByVal v As Object)
+    Private Sub Wartosc(ByVal typ As TypKolumny, ByVal v As Object, ByVal skala As Integer)
         Dim _Pusta As Boolean = v Is Nothing OrElse IsDBNull(v)
         Select Case typ
             Case TypKolumny.Int : If _Pusta Then _w.Write(CByte(0)) Else _w.Write(CByte(4)) : _w.Write(Convert.ToInt32(v))
             Case TypKolumny.BigInt : If _Pusta Then _w.Write(CByte(0)) Else _w.Write(CByte(8)) : _w.Write(Convert.ToInt64(v))
             Case TypKolumny.Bit : If _Pusta Then _w.Write(CByte(0)) Else _w.Write(CByte(1)) : _w.Write(CByte(IIf(Convert.ToBoolean(v), 1, 0)))
             Case TypKolumny.Float : If _Pusta Then _w.Write(CByte(0)) Else _w.Write(CByte(8)) : _w.Write(Convert.ToDouble(v))
+            Case TypKolumny.Decimal
+                If _Pusta Then
+                    _w.Write(CByte(0))
+                Else
+                    ' DECIMALN: a sign byte (1 positive) and the value times 10^scale in 16 bytes.
+                    Dim d As SqlTypes.SqlDecimal = SqlTypes.SqlDecimal.ConvertToPrecScale(New SqlTypes.SqlDecimal(CDec(v)), 38, skala)
+                    _w.Write(CByte(17)) : _w.Write(CByte(IIf(d.IsPositive, 1, 0)))
+                    For Each n As Integer In d.Data : _w.Write(n) : Next
+                End If
             Case TypKolumny.DateTime
                 If _Pusta Then
                     _w.Write(CByte(0))

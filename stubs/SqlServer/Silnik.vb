@@ -11,12 +11,15 @@ Public Enum TypKolumny
     Float
     DateTime
     NVarChar
+    [Decimal]
 End Enum
 
 ''' <summary>A statement's result: rows with their columns, a row count, or an error.</summary>
 Public Class Wynik
     Public Kolumny As List(Of String)
     Public Typy As List(Of TypKolumny)
+    ''' <summary>Each column's scale (decimals), used by the decimal columns.</summary>
+    Public Skale As List(Of Integer)
     Public Wiersze As New List(Of Object())
     Public Ile As Integer = -1
     Public Blad As String
@@ -105,7 +108,7 @@ Public Class Silnik
 
     ''' <summary>Reads all rows; each column's type follows its values (its declared type when all are NULL).</summary>
     Private Sub Czytaj(ByVal k As SqliteCommand, ByVal w As Wynik)
-        w.Kolumny = New List(Of String) : w.Typy = New List(Of TypKolumny)
+        w.Kolumny = New List(Of String) : w.Typy = New List(Of TypKolumny) : w.Skale = New List(Of Integer)
         Using r = k.ExecuteReader
             For i As Integer = 0 To r.FieldCount - 1
                 w.Kolumny.Add(Regex.Replace(r.GetName(i), "^[\w""]+\.""?(\w+)""?$", "$1"))
@@ -122,28 +125,42 @@ Public Class Silnik
                 w.Wiersze.Add(_Wiersz)
             End While
             For i As Integer = 0 To r.FieldCount - 1
-                w.Typy.Add(TypZWartosci(w.Wiersze.Select(Function(x) x(i)).Where(Function(v) Not IsDBNull(v) AndAlso v IsNot Nothing).ToList, r.GetDataTypeName(i)))
+                Dim _Wartosci As List(Of Object) = w.Wiersze.Select(Function(x) x(i)).Where(Function(v) Not IsDBNull(v) AndAlso v IsNot Nothing).ToList
+                w.Typy.Add(TypZWartosci(_Wartosci, r.GetDataTypeName(i)))
+                w.Skale.Add(If(w.Typy(i) = TypKolumny.Decimal, Skala(_Wartosci, r.GetDataTypeName(i)), 0))
             Next
         End Using
     End Sub
 
+    ''' <summary>Decimal, numeric and money columns, and other non-integer numbers but float/real columns, come as decimal, as in SQL Server.</summary>
     Private Function TypZWartosci(ByVal wartosci As List(Of Object), ByVal zadeklarowany As String) As TypKolumny
+        Dim _Typ As String = Regex.Replace(If(zadeklarowany, "").ToLower, "\W.*", "")
         If wartosci.Count = 0 Then
-            Select Case Regex.Replace(If(zadeklarowany, "").ToLower, "\W.*", "")
+            Select Case _Typ
                 Case "int", "integer", "smallint", "tinyint" : Return TypKolumny.Int
                 Case "bigint" : Return TypKolumny.BigInt
                 Case "bit" : Return TypKolumny.Bit
-                Case "float", "real", "decimal", "numeric", "money" : Return TypKolumny.Float
+                Case "float", "real" : Return TypKolumny.Float
+                Case "decimal", "numeric", "money" : Return TypKolumny.Decimal
                 Case "datetime", "date" : Return TypKolumny.DateTime
                 Case Else : Return TypKolumny.NVarChar
             End Select
         End If
         If wartosci.All(Function(v) TypeOf v Is Boolean) Then Return TypKolumny.Bit
         If wartosci.All(Function(v) TypeOf v Is DateTime) Then Return TypKolumny.DateTime
+        Dim _Liczby As Boolean = wartosci.All(Function(v) TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Byte OrElse TypeOf v Is Long OrElse TypeOf v Is Double OrElse TypeOf v Is Single OrElse TypeOf v Is Decimal)
+        If _Liczby AndAlso (_Typ = "decimal" OrElse _Typ = "numeric" OrElse _Typ = "money") Then Return TypKolumny.Decimal
         If wartosci.All(Function(v) TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Byte OrElse TypeOf v Is Long) Then
             Return IIf(wartosci.All(Function(v) Convert.ToInt64(v) >= Integer.MinValue AndAlso Convert.ToInt64(v) <= Integer.MaxValue), TypKolumny.Int, TypKolumny.BigInt)
         End If
-        If wartosci.All(Function(v) TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Byte OrElse TypeOf v Is Long OrElse TypeOf v Is Double OrElse TypeOf v Is Single OrElse TypeOf v Is Decimal) Then Return TypKolumny.Float
+        If _Liczby Then Return IIf(_Typ = "float" OrElse _Typ = "real", TypKolumny.Float, TypKolumny.Decimal)
         Return TypKolumny.NVarChar
+    End Function
+
+    ''' <summary>The declared scale, as 2 in decimal(15,2); else the most decimals of the values.</summary>
+    Private Function Skala(ByVal wartosci As List(Of Object), ByVal zadeklarowany As String) As Integer
+        Dim m As Match = Regex.Match(If(zadeklarowany, ""), ",\s*(\d+)\s*\)")
+        If m.Success Then Return CInt(m.Groups(1).Value)
+        Return wartosci.Select(Function(v) (Decimal.GetBits(CDec(v))(3) >> 16) And &HFF).DefaultIfEmpty(0).Max
     End Function
 End Class

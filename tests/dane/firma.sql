@@ -15,15 +15,15 @@ INSERT INTO CDN.Towary VALUES (4, 'SER', 'Ser żółty Gouda plastry', '59000000
 CREATE TABLE CDN.DefCeny (DfC_Lp int, DfC_Nazwa nvarchar(40));
 INSERT INTO CDN.DefCeny VALUES (1, 'Detaliczna');
 INSERT INTO CDN.DefCeny VALUES (2, 'Hurtowa');
-CREATE TABLE CDN.TwrCeny (TwC_TwrID int, TwC_TwCNumer int, TwC_Wartosc decimal, TwC_Typ int);
+CREATE TABLE CDN.TwrCeny (TwC_TwrID int, TwC_TwCNumer int, TwC_Wartosc decimal(15,2), TwC_Typ int);
 INSERT INTO CDN.TwrCeny VALUES (1, 1, 3.49, 2);
 INSERT INTO CDN.TwrCeny VALUES (1, 2, 2.80, 1);
 INSERT INTO CDN.TwrCeny VALUES (2, 1, 6.15, 2);
 INSERT INTO CDN.TwrCeny VALUES (2, 2, 4.00, 1);
 INSERT INTO CDN.TwrCeny VALUES (3, 1, 1.99, 2);
 INSERT INTO CDN.TwrCeny VALUES (3, 2, 1.50, 1);
-INSERT INTO CDN.TwrCeny VALUES (4, 1, 12.50, 2);
-INSERT INTO CDN.TwrCeny VALUES (4, 2, 10.00, 1);
+INSERT INTO CDN.TwrCeny VALUES (4, 1, 1.15, 2);
+INSERT INTO CDN.TwrCeny VALUES (4, 2, 6.10, 1);
 CREATE TABLE CDN.Magazyny (Mag_MagId int PRIMARY KEY, Mag_Symbol nvarchar(20), Mag_NieAktywny int);
 INSERT INTO CDN.Magazyny VALUES (1, 'MAGAZYN', 0);
 INSERT INTO CDN.Magazyny VALUES (2, 'SKLEP', 0);

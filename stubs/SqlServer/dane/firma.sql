@@ -15,7 +15,7 @@ INSERT INTO CDN.Towary VALUES (4, 'SER', 'Ser żółty Gouda plastry', '59000000
 CREATE TABLE CDN.DefCeny (DfC_Lp int, DfC_Nazwa nvarchar(40));
 INSERT INTO CDN.DefCeny VALUES (1, 'Detaliczna');
 INSERT INTO CDN.DefCeny VALUES (2, 'Hurtowa');
-CREATE TABLE CDN.TwrCeny (TwC_TwrID int, TwC_TwCNumer int, TwC_Wartosc decimal, TwC_Typ int);
+CREATE TABLE CDN.TwrCeny (TwC_TwrID int, TwC_TwCNumer int, TwC_Wartosc decimal(15,2), TwC_Typ int);
 INSERT INTO CDN.TwrCeny VALUES (1, 1, 3.49, 2);
 INSERT INTO CDN.TwrCeny VALUES (1, 2, 2.80, 1);
 INSERT INTO CDN.TwrCeny VALUES (2, 1, 6.15, 2);
