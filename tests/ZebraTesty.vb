@@ -193,6 +193,14 @@ Public Class ZebraTesty
         Assert.Contains("^FDODBIORCA^FS", _Etykieta)
         Assert.Contains("^FD5900000000011^FS", _Etykieta)
         Assert.DoesNotContain("SOK", _Wydruk)
+        ' A query that returns no row leaves the tag's place empty, and the labels still print.
+        File.Delete(Rejestr_Odczytaj("Ścieżka do drukarki"))
+        Rejestr_Zapisz("Zapytanie SQL 1 (@@sql1@@)", "select Knt_Nazwa1 from CDN.Kontrahenci where Knt_Kod = 'MLYN'")
+        Wybierz_Dokument(0)
+        UI(Sub() _Forma.Button_Drukuj.PerformClick())
+        _Wydruk = Drukarka()
+        Assert.Equal(2, _Wydruk.Split({"^XA"}, StringSplitOptions.None).Length - 1)
+        Assert.Contains("^FO20,280^A0N,20,20^FD^FS", _Wydruk)
     End Sub
 
     <Fact>

@@ -239,12 +239,12 @@ Partial Public Class Form_Zebra
                                 ' tag is left in the template as is.
                                 If sql1.Trim <> "" Then
 
-                                    wz_ = Replace(wz_, "@@sql1@@", "" & Module_JK_Tabele.Tabela_WykonajPolecenie_Scalar(sql1).ToString.Trim)
+                                    wz_ = Replace(wz_, "@@sql1@@", ("" & Module_JK_Tabele.Tabela_WykonajPolecenie_Scalar(sql1)).Trim)
 
                                 End If
                                 If sql2.Trim <> "" Then
 
-                                    wz_ = Replace(wz_, "@@sql2@@", "" & Module_JK_Tabele.Tabela_WykonajPolecenie_Scalar(sql2).ToString.Trim)
+                                    wz_ = Replace(wz_, "@@sql2@@", ("" & Module_JK_Tabele.Tabela_WykonajPolecenie_Scalar(sql2)).Trim)
 
                                 End If
 
