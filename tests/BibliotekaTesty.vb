@@ -195,6 +195,7 @@ Public Class BibliotekaTesty
         UI(Sub()
                Using f As New Form_Autor
                    f.Show()
+                   Assert.Equal(5, Kontrolka(Of Panel)(f, "Panel_Logo_Autor").Controls.Count)
                    Assert.Contains("DEMO", Kontrolka(Of Label)(f, "Label1").Text)
                    Assert.False(Kontrolka(Of CheckBox)(f, "CheckBox_AsystaPrzeczytana").Checked)
                    Kontrolka(Of CheckBox)(f, "CheckBox_AsystaPrzeczytana").Checked = True

@@ -96,6 +96,20 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
+    Public Sub Z1_AUTOINSTALL_po_nowej_wersji_zapisuje_ustawienia_i_konczy()
+        ' An older stored version opens the settings dialog, which AUTOINSTALL tests and saves alone.
+        Rejestr_Zapisz("Wersja", "0.0.0.1")
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\JK\JKBibliotekax35", True).DeleteValue("Czy ogonki")
+        Dim _Proces As Process = Program("AUTOINSTALL")
+        Dim _Koniec As Boolean = _Proces.WaitForExit(60000)
+        If Not _Koniec Then _Proces.Kill()
+        Assert.True(_Koniec)
+        Using _Program = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\JK\JKZEBRA")
+            Assert.Equal("Nie", _Program.GetValue("Czy ogonki"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Z2_typ_dokumentu_i_wyszukiwanie()
         Start()
         Assert.Equal({"PZ/1/2025", "PZ/2/2025"}, Kolumna(_Forma.DGV_Dok, "DGV_Dokument"))
@@ -243,6 +257,20 @@ Public Class ZebraTesty
                _Forma.Button_Drukuj.PerformClick()
            End Sub)
         Assert.Contains("Brak wzoru etykiety!", Komunikaty.Last)
+        ' A label file that can't be written ends that row's print with its error.
+        Dim _Plik As String = Path.Combine(Path.GetTempPath, "etykieta.txt")
+        File.Delete(_Plik)
+        Directory.CreateDirectory(_Plik)
+        Rejestr_Zapisz("Ile znaków w lini", "10")
+        Try
+            Wybierz_Dokument(0)
+            UI(Sub() K(Of ComboBox)("ComboBox_Etykieta").SelectedIndex = 0)
+            Assert.True(Threading.Tasks.Task.Run(Sub() UI(Sub() _Forma.Button_Drukuj.PerformClick())).Wait(60000))
+        Finally
+            Directory.Delete(_Plik)
+        End Try
+        Assert.Contains("etykieta.txt", Komunikaty.Last)
+        Assert.False(_Forma.TSL_Status.Visible)
     End Sub
 
     <Fact>
@@ -251,15 +279,21 @@ Public Class ZebraTesty
         Assert.Contains(Komunikaty, Function(k) k.Contains("Błędna ilość parametrów wejściowych!"))
     End Sub
 
-    <Fact>
-    Public Sub Z7_wiersz_polecen_drukuje_dokument_i_konczy()
+    ''' <summary>Starts JKZEBRA.exe with these arguments and the tests' settings copied to its own key.</summary>
+    Private Function Program(ByVal argumenty As String) As Process
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\JK\JKZEBRA", False)
         Using _Ja = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\JK\JKBibliotekax35"), _Program = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\JK\JKZEBRA")
             For Each n As String In _Ja.GetValueNames
                 _Program.SetValue(n, _Ja.GetValue(n))
             Next
         End Using
         Dim _Exe As String = Path.Combine(Path.GetDirectoryName(GetType(Form_Zebra).Assembly.Location), "JKZEBRA.exe")
-        Dim _Proces As Process = Process.Start(New ProcessStartInfo("mono", """" & _Exe & """ Firma1 JK_ZEBRA.txt 1") With {.UseShellExecute = False})
+        Return Process.Start(New ProcessStartInfo("mono", """" & _Exe & """ " & argumenty) With {.UseShellExecute = False})
+    End Function
+
+    <Fact>
+    Public Sub Z7_wiersz_polecen_drukuje_dokument_i_konczy()
+        Dim _Proces As Process = Program("Firma1 JK_ZEBRA.txt 1")
         Assert.True(_Proces.WaitForExit(60000))
         Dim _Wydruk As String = Drukarka()
         Assert.Equal(2, _Wydruk.Split({"^XA"}, StringSplitOptions.None).Length - 1)

@@ -18,9 +18,9 @@ Public Class Form_Autor
         Label_Nazwa_Programu.Text = My.Application.Info.AssemblyName & _
             " [ver." & My.Application.Info.Version.ToString & "]"
 
-        ' With a different logo configured, the designer logo and both link labels are removed,
-        ' leaving only the zoomed image.
-        If Not Object.Equals(JK_Logo_Autora, My.Resources.JK_soft) Then
+        ' With a logo configured, the designer logo and both link labels are removed, leaving only
+        ' the zoomed image.
+        If Not IsNothing(JK_Logo_Autora) Then
             Panel_Logo_Autor.Controls.Clear()
             Panel_Logo_Autor.BackgroundImage = JK_Logo_Autora
             Panel_Logo_Autor.BackgroundImageLayout = ImageLayout.Zoom

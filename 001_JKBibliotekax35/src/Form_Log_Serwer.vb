@@ -133,13 +133,13 @@ Public Class Form_Log_Serwer
         End If
 
         ' This runs before the cooperation flags are reread from the registry below, so it sees
-        ' the values already held in Module_JK_Tabele. The NIP entry is appended on every load.
+        ' the values already held in Module_JK_Tabele. The NIP entry is appended once.
         If (JK_Bibliotekax_3_5.Module_JK_Tabele._Wspolpraca_Z_Optima = False And JK_Bibliotekax_3_5.Module_JK_Tabele._Wspolpraca_Z_Subiekt = False) Or JK_Bibliotekax_3_5.Module_JK_Tabele._Czy_Jest_SQL = False Then
             If IsNothing(JK_Module1.DGV_Par_Dodatkowe) Then
                 JK_Module1.DGV_Par_Dodatkowe = New ArrayList
             End If
             Dim Dod_Par() As String = {"NIP", "wprowadź NIP firmy"}
-            JK_Module1.DGV_Par_Dodatkowe.Add(Dod_Par)
+            If Not JK_Module1.DGV_Par_Dodatkowe.Cast(Of Object).Any(Function(p) p(0) = "NIP") Then JK_Module1.DGV_Par_Dodatkowe.Add(Dod_Par)
         End If
 
         If JK_Bibliotekax_3_5.Module_JK_Tabele._Czy_Jest_SQL Then
@@ -314,8 +314,9 @@ Public Class Form_Log_Serwer
         If JK_Bibliotekax_3_5.Module_JK_Tabele._Czy_Jest_SQL Then
             ' This is an unattended run triggered by an AUTOINSTALL command line. It tests with
             ' False as the seventh argument, where the button passes True, and then calls the save
-            ' handler. That handler is still subject to the extra-parameters tab check.
+            ' handler, with no one there to open the extra-parameters tab.
             If Command() = "AUTOINSTALL" Then
+                Czy_Byly_DodatkoweParametry = True
                 ProgressBar1.Visible = True
                 ProgressBar1.Refresh()
                 Me.Refresh()

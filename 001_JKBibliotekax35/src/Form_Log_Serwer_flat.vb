@@ -120,7 +120,7 @@ Public Class Form_Log_Serwer_flat
             Dim par(1) As String
             par(0) = "NIP"
             par(1) = "wprowadź NIP firmy"
-            DGV_Par_Dodatkowe.Add(par)
+            If Not DGV_Par_Dodatkowe.Cast(Of Object).Any(Function(p) p(0) = "NIP") Then DGV_Par_Dodatkowe.Add(par)
 
         End If
         If _Czy_Jest_SQL Then
@@ -290,6 +290,7 @@ Public Class Form_Log_Serwer_flat
             ' is the sole argument, with exactly that case.
             Dim opcja As String = Microsoft.VisualBasic.Command()
             If opcja = "AUTOINSTALL" Then
+                Czy_Byly_DodatkoweParametry = True
                 ProgressBar1.Visible = True
                 ProgressBar1.Refresh()
                 Me.Refresh()

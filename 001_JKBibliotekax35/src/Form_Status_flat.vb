@@ -210,7 +210,7 @@ Public Class Form_Status_flat
             _row.Item("STAT_Aplikacja") = My.Application.Info.AssemblyName.Trim
             _row.Item("STAT_Stanowisko") = My.Computer.Name.Trim
             _row.Item("STAT_Godzina") = Now
-            _row.Item("STAT_Komunikat") = Tekst.Replace("'", "''").Replace("""", """""")
+            _row.Item("STAT_Komunikat") = Tekst
             _row.Item("STAT_Status") = pom_status_id
             pom_stat_tab1.Rows.Add(_row)
         End If
@@ -294,7 +294,7 @@ Public Class Form_Status_flat
             _row.Item("STAT_Aplikacja") = My.Application.Info.AssemblyName.Trim
             _row.Item("STAT_Stanowisko") = My.Computer.Name.Trim
             _row.Item("STAT_Godzina") = Now
-            _row.Item("STAT_Komunikat") = Tekst.Replace("'", "''").Replace("""", """""")
+            _row.Item("STAT_Komunikat") = Tekst
             _row.Item("STAT_Status") = pom_status_id
             pom_stat_tab1.Rows.Add(_row)
         End If

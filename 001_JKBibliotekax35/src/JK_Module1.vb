@@ -11,7 +11,10 @@ Public Module JK_Module1
     ''' The program's icon for the library's dialogs; Nothing leaves the default icon.
     ''' </summary>
     Public JK_Ikona_Programu As Icon
-    Public JK_Logo_Autora As Image = My.Resources.JK_soft
+    ''' <summary>
+    ''' The program's logo for Form_Autor; Nothing leaves the designer logo and its links.
+    ''' </summary>
+    Public JK_Logo_Autora As Image
     Public JK_Form_Autor_Text As String = "O programie"
 
     ''' <summary>

@@ -49,12 +49,13 @@ Public Module Module_JK_Tabele
         Try
             '
             Dim _Connection_String As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _strPath & ";Extended Properties=dBase IV"
-            Dim _Connection As New OleDb.OleDbConnection(_Connection_String)
-            _Connection.Open()
-            Dim dBaseAdapter As New OleDb.OleDbDataAdapter(_Komenda, _Connection)
-            Dim dBaseDataSet As New DataSet("dBaseTables")
-            dBaseAdapter.Fill(dBaseDataSet, "MydBase")
-            _Tabela = dBaseDataSet.Tables("MydBase")
+            Using _Connection As New OleDb.OleDbConnection(_Connection_String)
+                _Connection.Open()
+                Dim dBaseAdapter As New OleDb.OleDbDataAdapter(_Komenda, _Connection)
+                Dim dBaseDataSet As New DataSet("dBaseTables")
+                dBaseAdapter.Fill(dBaseDataSet, "MydBase")
+                _Tabela = dBaseDataSet.Tables("MydBase")
+            End Using
             '
             _Bledy_Ostatni_Komunikat = ""
             '
@@ -211,6 +212,7 @@ Public Module Module_JK_Tabele
             '
         Catch ex As Exception
             '
+            If TypeOf ShowRec Is IDataReader Then ShowRec.Close()
             _Bledy_Obsługa_Komunikatow("#CBłąd! " & Komunikat_Podziel(ex.Message & "||" & TekstPolecenia, "|"))
             '
             If _proba_Nr < 5 And (InStr(ex.Message.ToUpper, "TIMEOUT") > 0 Or InStr(ex.Message.ToUpper, "TIME OUT") > 0 Or InStr(ex.Message.ToUpper, "TIME-OUT") > 0 Or InStr(ex.Message.ToUpper, "DEADLOCK") > 0) Then
@@ -375,6 +377,8 @@ Public Module Module_JK_Tabele
                         '
                         _Forma_Wolajaca.Tag = False
                         '
+                        Exit Function
+                        '
                     End If
                     '
                 End If
@@ -403,6 +407,7 @@ Public Module Module_JK_Tabele
                                                    IIf(_Serwer_Integrated_Security, "Integrated Security=True", "user id=" & _Serwer_User & ";" & _
                                                                                                                 "password=" & _Serwer_Haslo).ToString
                 '
+                If Not IsNothing(Connection_Baza) Then Connection_Baza.Close()
                 Connection_Baza = New SqlConnection(_Connection_String)
                 Connection_Baza.Open()
                 '
@@ -418,6 +423,7 @@ Public Module Module_JK_Tabele
                                                                     IIf(_Serwer_Integrated_Security, "Integrated Security=True", "user id=" & _Serwer_User & ";" & _
                                                                                                                                  "password=" & _Serwer_Haslo).ToString
                     '
+                    If Not IsNothing(Connection_Konfiguracja) Then Connection_Konfiguracja.Close()
                     Connection_Konfiguracja = New SqlConnection(_Connection_Konfiguracja_String)
                     Connection_Konfiguracja.Open()
                     '
@@ -633,6 +639,7 @@ Public Module Module_JK_Tabele
                                                IIf(_Serwer_Integrated_Security, "Integrated Security=True", "user id=" & _Serwer_User & ";" & _
                                                                                                             "password=" & _Serwer_Haslo).ToString
             '
+            If Not IsNothing(Connection_Baza) Then Connection_Baza.Close()
             Connection_Baza = New SqlConnection(_Connection_String)
             Connection_Baza.Open()
             '
@@ -649,6 +656,7 @@ Public Module Module_JK_Tabele
                                                                 IIf(_Serwer_Integrated_Security, "Integrated Security=True", "user id=" & _Serwer_User & ";" & _
                                                                                                                              "password=" & _Serwer_Haslo).ToString
                 '
+                If Not IsNothing(Connection_Konfiguracja) Then Connection_Konfiguracja.Close()
                 Connection_Konfiguracja = New SqlConnection(_Connection_Konfiguracja_String)
                 Connection_Konfiguracja.Open()
                 '
@@ -879,6 +887,7 @@ Public Module Module_JK_Tabele
             Dim readSrv As String = ""
             '
             readSrv = _Reader.ReadToEnd()
+            _Reader.Close()
             '
             Tabela_WykonajPolecenie(readSrv, _Czy_Konfiguracja)
             '

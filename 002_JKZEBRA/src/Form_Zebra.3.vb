@@ -25,6 +25,7 @@ Partial Public Class Form_Zebra
             '-------------------- odczyt wzoru etykiety ------------------------
             Dim str As New IO.StreamReader(CStr(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString & IIf(InStrRev(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do etykiet", False).ToString, "\") = 1, "", "\") & Module_JK_Tabele.__OPT_Baza & "\" & ComboBox_Etykieta.Text))
             Dim wz As String = str.ReadToEnd
+            str.Close()
 
             '------------------------
             Dim il_m_p As Integer = 2

@@ -17,9 +17,11 @@ Partial Public Class Form_Zebra
         Dim _complete As Boolean = False
         Dim fp As System.IO.FileStream
         Dim bytedtstring As Byte()
+        Dim _proba As Integer = 0
 
         ' Repeats until the temp file is created and written, so a file still held open by an
-        ' earlier copy just causes another attempt. The loop has no retry limit.
+        ' earlier copy just causes another attempt, 100 ms later. After 50 failed attempts the
+        ' error goes on to the caller.
         While _complete = False
             Try
                 fp = System.IO.File.Create(_path_file & "etykieta.txt")
@@ -32,7 +34,9 @@ Partial Public Class Form_Zebra
 
                 _complete = True
             Catch ex As Exception
-
+                _proba += 1
+                If _proba >= 50 Then Throw
+                Threading.Thread.Sleep(100)
             End Try
         End While
 
@@ -68,6 +72,7 @@ Partial Public Class Form_Zebra
             ' Reads only the output of the last started process. If no process was started, the
             ' call throws, and the Catch below ignores that like any other error here.
             Dim returnString As String = exe.StandardOutput.ReadToEnd()
+            exe.Dispose()
 
         Catch ex As Exception
 
@@ -394,6 +399,7 @@ Partial Public Class Form_Zebra
     Private Sub TSB_Konfiguracja_Click(sender As Object, e As EventArgs) Handles TSB_Konfiguracja.Click
         Dim _agent As New JK_Bibliotekax_3_5.Form_Log_Serwer
         _agent.ShowDialog(Me)
+        _agent.Dispose()
         ' Settings changed in this dialog take effect only after the application is restarted.
         JK_Komunikat(_Tlo._Bez_tla_okna, _Ikona._Informacja, "Uwaga", "Aby zmiany zostały wprowadzone uruchom ponownie aplikację!", , , , , True)
     End Sub

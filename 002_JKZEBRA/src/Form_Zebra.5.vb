@@ -46,8 +46,14 @@ Partial Public Class Form_Zebra
 
         '»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»»
 
-        ' Connects first, so the templates listed are those of the company chosen.
-        polaczenie()
+        ' Connects first, so the templates listed are those of the company chosen. A failed
+        ' connection ends the guard before its error goes on to the caller.
+        Try
+            polaczenie()
+        Catch
+            _Load = False
+            Throw
+        End Try
 
         ComboBox_Etykieta.Items.Clear()
         Try
@@ -139,6 +145,7 @@ Partial Public Class Form_Zebra
                                 IIf(_Serwer_Integrated_Security, "Integrated Security=True", _
                                 "user id=" & _Serwer_User & ";password=" & _Serwer_Haslo).ToString
             '======================================================================
+            If Not IsNothing(Connection_Baza) Then Connection_Baza.Close()
             Connection_Baza = New Data.SqlClient.SqlConnection(Connection_String)
             ' Open failures are not caught here and propagate to the caller.
             Connection_Baza.Open()
