@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 Public Class Form_Status_flat
     Dim pom_stat_tab As New DataTable
     Dim pom_stat_tab1 As New DataTable ' czy nie ma sql

@@ -1,12 +1,9 @@
 Imports System.IO
 Imports JK_Bibliotekax_3_5
-Imports JK_Bibliotekax_3_5.CL_Towar
 Imports JK_Bibliotekax_3_5.Form_Komunikat_Module
 Imports JK_Bibliotekax_3_5.JK_Rejestry
-Imports JK_Bibliotekax_3_5.Module_JK_Dane
 Imports JK_Bibliotekax_3_5.Module_JK_Funkcje
 Imports JK_Bibliotekax_3_5.Module_JK_Tabele
-Imports JK_ZEBRA.CL_Drukarki
 
 Partial Public Class Form_Zebra
     Inherits JK_Bibliotekax_3_5.Form_Pusta

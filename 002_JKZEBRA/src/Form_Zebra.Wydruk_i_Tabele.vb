@@ -1,8 +1,6 @@
 Imports JK_Bibliotekax_3_5.JK_Rejestry
-Imports JK_Bibliotekax_3_5.JK_Tekst_Opcje
 Imports JK_Bibliotekax_3_5.Form_Komunikat_Module
 Imports JK_Bibliotekax_3_5.Module_JK_Tabele
-Imports JK_Bibliotekax_3_5.JK_Komunikaty
 Imports JK_Bibliotekax_3_5
 
 Partial Public Class Form_Zebra
