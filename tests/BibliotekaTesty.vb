@@ -82,7 +82,7 @@ Public Class BibliotekaTesty
     <Fact>
     Public Sub Tabela_Insert_P1_i_Sprawdz_Tabele()
         Polacz()
-        UI(Sub() Tabeal_STAT())
+        UI(Sub() Tabela_STAT())
         Dim _Id1, _Id2 As Object
         UI(Sub()
                _Id1 = Tabela_Insert("JK_STAT", "STAT_Aplikacja, STAT_Stanowisko, STAT_Godzina, STAT_Komunikat, STAT_Status", "'a', 'b', getdate(), 'c', 0", "STAT_ID", "STAT_ID", False)
@@ -218,7 +218,7 @@ Public Class BibliotekaTesty
         _Czy_Jest_SQL = sql
         If sql Then
             Polacz()
-            UI(Sub() Tabeal_STAT())
+            UI(Sub() Tabela_STAT())
         End If
         UI(Sub()
                Using f As New Form_Status_flat
@@ -283,7 +283,7 @@ Public Class BibliotekaTesty
     <Fact>
     Public Sub Sprawdz_Wersje_dodaje_podnosi_i_odrzuca_nowsza()
         Polacz()
-        UI(Sub() Tabeal_CDN_JK_Nakladki())
+        UI(Sub() Tabela_CDN_JK_Nakladki())
         Dim _Wersja = Function() Tabela_WykonajPolecenie_Scalar("SELECT JK_Nakladki_Wersja FROM JK_Nakladki WHERE JK_Nakladki_Nazwa = 'JKBibliotekax35'")
         UI(Sub() Assert.True(Module_JK_Update.Sprawdz_Wersje()))
         UI(Sub() Assert.Equal("1.0.0.0", _Wersja()))
@@ -299,7 +299,7 @@ Public Class BibliotekaTesty
     <Fact>
     Public Sub Sprawdz_Komunikaty_pokazuje_nieprzeczytany_raz()
         Polacz()
-        UI(Sub() Tabeal_Komunikaty())
+        UI(Sub() Tabela_Komunikaty())
         UI(Sub() Tabela_WykonajPolecenie("INSERT INTO JK_Komunikaty (JK_Komunikaty_Aplikacja, JK_Komunikaty_Stanowisko, JK_Komunikaty_Data, JK_Komunikaty_Komunikat, JK_Komunikaty_Status) VALUES " &
                                          "('JKBibliotekax35', '', getdate(), 'Dla wszystkich', 0), ('JKBibliotekax35', 'inny', getdate(), 'Dla innego', 0), ('Inna', '', getdate(), 'Inna aplikacja', 0)"))
         UI(Sub() Module_JK_Update.Sprawdz_Komunikaty())

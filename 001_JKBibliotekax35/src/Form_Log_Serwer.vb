@@ -14,7 +14,7 @@ Public Class Form_Log_Serwer
     ''' NT and SQL share one container, so this event also fires when NT is picked. Login fields are
     ''' usable only for SQL authentication.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
+    Private Sub RadioButton_SQL_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
         GroupBox1.Enabled = RadioButton_SQL.Checked
     End Sub
 

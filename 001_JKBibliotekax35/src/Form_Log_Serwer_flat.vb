@@ -4,7 +4,7 @@
 ''' JK_Rejestry on save.
 ''' </summary>
 Public Class Form_Log_Serwer_flat
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
+    Private Sub RadioButton_SQL_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_SQL.CheckedChanged
         GroupBox1.Enabled = RadioButton_SQL.Checked
     End Sub
 
@@ -95,7 +95,7 @@ Public Class Form_Log_Serwer_flat
         GroupBox2.Enabled = RadioButton_WWW.Checked
         TextBox_LL.Enabled = Not RadioButton_WWW.Checked
     End Sub
-    Private Sub Form_Log_Serwer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Log_Serwer_flat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = JK_Ikona_Programu
 
         AddHandler Button_Zapisz.MouseEnter, AddressOf JK_Funkcje_Graficzne.JK_MouseEnter

@@ -1,6 +1,6 @@
 Public Class Form_Poczta_SMTP_Ustawienia_flat
 
-    Private Sub Form_Poczta_SMTP_Ustawienia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Poczta_SMTP_Ustawienia_flat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         JK_Czy_Demo_DLL("Form_Poczta_SMTP_Ustawienia_Load")
         AddHandler Button_OK.MouseEnter, AddressOf JK_MouseEnter
         AddHandler Button_OK.MouseLeave, AddressOf JK_MouseLeave

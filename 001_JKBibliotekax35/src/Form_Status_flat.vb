@@ -358,7 +358,7 @@ Public Class Form_Status_flat
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_WyslijPoczte.Click
+    Private Sub Button_WyslijPoczte_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_WyslijPoczte.Click
         Dim _Pom As String = "Treść statusu : " & _
             JK_Poczta_CrLF & JK_Poczta_CrLF
 

@@ -350,18 +350,18 @@ Public Module Module_JK_Tabele
     End Function
     Public Function Ustal_Connection(ByVal _Forma_Wolajaca As Object, Optional ByVal test_daty_produkcji As Boolean = True) As Boolean
         '
-        Dim w As String = My.Application.Info.Version.ToString
-        Dim ww() As String = w.Split(".")
+        Dim wersja As String = My.Application.Info.Version.ToString
+        Dim wersja_czesci() As String = wersja.Split(".")
         '
         If _Czy_Jest_SQL Then
             '
             If Rejestr_Czy_jest("Wersja") Then
                 '
-                Dim zdana_wersja As String = Rejestr_Odczytaj("Wersja").ToString
-                Dim zzdana_wersja() As String = zdana_wersja.Split(".")
+                Dim zapisana_wersja As String = Rejestr_Odczytaj("Wersja").ToString
+                Dim zapisana_wersja_czesci() As String = zapisana_wersja.Split(".")
                 '
-                If Format(CInt(zzdana_wersja(0)), "00000") & Format(CInt(zzdana_wersja(1)), "00000") & Format(CInt(zzdana_wersja(2)), "00000") & Format(CInt(zzdana_wersja(3)), "00000") <
-                   Format(CInt(ww(0)), "00000") & Format(CInt(ww(1)), "00000") & Format(CInt(ww(2)), "00000") & Format(CInt(ww(3)), "00000") Then
+                If Format(CInt(zapisana_wersja_czesci(0)), "00000") & Format(CInt(zapisana_wersja_czesci(1)), "00000") & Format(CInt(zapisana_wersja_czesci(2)), "00000") & Format(CInt(zapisana_wersja_czesci(3)), "00000") <
+                   Format(CInt(wersja_czesci(0)), "00000") & Format(CInt(wersja_czesci(1)), "00000") & Format(CInt(wersja_czesci(2)), "00000") & Format(CInt(wersja_czesci(3)), "00000") Then
                     '
                     Rejestr_Zapisz("Pokazuj informacja o nowszych/lepszych wersjach <Tak/Nie>", "Tak")
                     '
@@ -440,14 +440,14 @@ Public Module Module_JK_Tabele
                 '
                 If _Czy_Jest_SQL Then
                     '
-                    Call Tabeal_STAT()
-                    Call Tabeal_Komunikaty()
+                    Call Tabela_STAT()
+                    Call Tabela_Komunikaty()
                     '
                     Call Sprawdz_Komunikaty()
                     '
                     If _Sprawdzac_Wersje Then
                         '
-                        Call Tabeal_CDN_JK_Nakladki()
+                        Call Tabela_CDN_JK_Nakladki()
                         '
                         If Sprawdz_Wersje() = False Then
                             '
@@ -491,11 +491,11 @@ Public Module Module_JK_Tabele
             '
             If Rejestr_Czy_jest("Wersja") Then
                 '
-                Dim zdana_wersja As String = Rejestr_Odczytaj("Wersja").ToString
-                Dim zzdana_wersja() As String = zdana_wersja.Split(".")
+                Dim zapisana_wersja As String = Rejestr_Odczytaj("Wersja").ToString
+                Dim zapisana_wersja_czesci() As String = zapisana_wersja.Split(".")
                 '
-                If Format(CInt(zzdana_wersja(0)), "00000") & Format(CInt(zzdana_wersja(1)), "00000") & Format(CInt(zzdana_wersja(2)), "00000") & Format(CInt(zzdana_wersja(3)), "00000") <
-                   Format(CInt(ww(0)), "00000") & Format(CInt(ww(1)), "00000") & Format(CInt(ww(2)), "00000") & Format(CInt(ww(3)), "00000") Then
+                If Format(CInt(zapisana_wersja_czesci(0)), "00000") & Format(CInt(zapisana_wersja_czesci(1)), "00000") & Format(CInt(zapisana_wersja_czesci(2)), "00000") & Format(CInt(zapisana_wersja_czesci(3)), "00000") <
+                   Format(CInt(wersja_czesci(0)), "00000") & Format(CInt(wersja_czesci(1)), "00000") & Format(CInt(wersja_czesci(2)), "00000") & Format(CInt(wersja_czesci(3)), "00000") Then
                     '
                     Rejestr_Zapisz("Pokazuj informacja o nowszych/lepszych wersjach <Tak/Nie>", "Tak")
                     '
@@ -742,7 +742,7 @@ Public Module Module_JK_Tabele
     '
     ' Wewnętrzne tabele programu
     ' 
-    Public Sub Tabeal_CDN_JK_Nakladki()
+    Public Sub Tabela_CDN_JK_Nakladki()
         '
         Dim Tabela = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Nakladki]') AND type in (N'U')", "", False)
         '
@@ -767,7 +767,7 @@ Public Module Module_JK_Tabele
         End If
         '
     End Sub
-    Public Sub Tabeal_STAT()
+    Public Sub Tabela_STAT()
         '
         Dim Tabela = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_STAT]') AND type in (N'U')", "", False)
         '
@@ -795,7 +795,7 @@ Public Module Module_JK_Tabele
         End If
         '
     End Sub
-    Public Sub Tabeal_Komunikaty()
+    Public Sub Tabela_Komunikaty()
         '
         Dim Tabela = Tabela_Select("*", "sys.objects", "object_id = OBJECT_ID(N'[dbo].[JK_Komunikaty]') AND type in (N'U')", "", False)
         '
@@ -884,12 +884,12 @@ Public Module Module_JK_Tabele
             '
             _Reader = New StreamReader(JK_LastChar(My.Application.Info.DirectoryPath, "\") & _Nazwa_Pliku_SQL)
             '
-            Dim readSrv As String = ""
+            Dim _Skrypt_SQL As String = ""
             '
-            readSrv = _Reader.ReadToEnd()
+            _Skrypt_SQL = _Reader.ReadToEnd()
             _Reader.Close()
             '
-            Tabela_WykonajPolecenie(readSrv, _Czy_Konfiguracja)
+            Tabela_WykonajPolecenie(_Skrypt_SQL, _Czy_Konfiguracja)
             '
         End If
         '

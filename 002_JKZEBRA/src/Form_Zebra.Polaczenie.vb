@@ -162,7 +162,7 @@ Partial Public Class Form_Zebra
             If _Czy_Jest_SQL Then
                 If _Sprawdzac_Wersje Then
 
-                    Tabeal_CDN_JK_Nakladki()
+                    Tabela_CDN_JK_Nakladki()
 
                     Sprawdz_Wersje()
                 End If

@@ -278,7 +278,7 @@ Partial Public Class Form_Zebra
         Odswiez_DGV_Elem()
     End Sub
 
-    Private Sub DataGridView_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV_Dok.SelectionChanged
+    Private Sub DGV_Dok_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV_Dok.SelectionChanged
         Odswiez_DGV_Elem()
         ' A negative document type enables printing without a selected document.
         Button_Drukuj.Enabled = DGV_Dok.SelectedRows.Count > 0 Or pom_typ_dok < 0

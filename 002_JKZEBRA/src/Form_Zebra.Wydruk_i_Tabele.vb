@@ -14,7 +14,7 @@ Partial Public Class Form_Zebra
         Dim _path_file As String = System.IO.Path.GetTempPath()
         Dim _complete As Boolean = False
         Dim fp As System.IO.FileStream
-        Dim bytedtstring As Byte()
+        Dim _bytes As Byte()
         Dim _proba As Integer = 0
 
         ' Repeats until the temp file is created and written, so a file still held open by an
@@ -26,8 +26,8 @@ Partial Public Class Form_Zebra
 
                 ' GetBytes never adds the byte order mark, whatever the constructor flag says, so
                 ' the file holds only the label text as UTF-8.
-                bytedtstring = New System.Text.UTF8Encoding(True).GetBytes(_etykieta)
-                fp.Write(bytedtstring, 0, bytedtstring.Length)
+                _bytes = New System.Text.UTF8Encoding(True).GetBytes(_etykieta)
+                fp.Write(_bytes, 0, _bytes.Length)
                 fp.Close()
 
                 _complete = True
