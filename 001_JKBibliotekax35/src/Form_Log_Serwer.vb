@@ -148,7 +148,6 @@ Public Class Form_Log_Serwer
             Else
                 TextBox_Serwer.Text = "localhost"
             End If
-            TextBox_Serwer.Text = TextBox_Serwer.Text
 
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Instancja", False) Then
                 If JK_Rejestry.Rejestr_Odczytaj("Serwer_Instancja", False).ToString.Trim <> "" Then
@@ -200,7 +199,7 @@ Public Class Form_Log_Serwer
                 ' when assigned here.
                 NumericUpDown1.Value = JK_Rejestry.Rejestr_Odczytaj("Serwer_SQL_CommandTimeout", False)
             Else
-                NumericUpDown1.Value = "15"
+                NumericUpDown1.Value = 15
             End If
 
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Integrated_Security", False) Then

@@ -125,11 +125,10 @@ Public Class Form_Log_Serwer_flat
         End If
         If _Czy_Jest_SQL Then
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Komputer", False) Then
-                TextBox_Serwer.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Komputer", False))
+                TextBox_Serwer.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_Komputer", False)
             Else
                 TextBox_Serwer.Text = "localhost"
             End If
-            TextBox_Serwer.Text = TextBox_Serwer.Text
             ' An instance key that exists but is blank gives a bare computer name. Only a missing
             ' key falls back to "\Optima".
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Instancja", False) Then
@@ -142,26 +141,26 @@ Public Class Form_Log_Serwer_flat
             End If
 
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Baza", False) Then
-                TextBox_Baza.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza", False))
+                TextBox_Baza.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza", False)
             Else
                 TextBox_Baza.Text = "CDN_Demo"
             End If
 
             If _Wspolpraca_Z_Optima Then
                 If JK_Rejestry.Rejestr_Czy_jest("Serwer_HASP", False) Then
-                    TextBox_HASP.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_HASP", False))
+                    TextBox_HASP.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_HASP", False)
                 Else
                     TextBox_HASP.Text = ""
                 End If
 
                 If JK_Rejestry.Rejestr_Czy_jest("Serwer_Baza_Akronim", False) Then
-                    TextBox_Baza_Akronim.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza_Akronim", False))
+                    TextBox_Baza_Akronim.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_Baza_Akronim", False)
                 Else
                     TextBox_Baza_Akronim.Text = "Demo"
                 End If
 
                 If JK_Rejestry.Rejestr_Czy_jest("Serwer_Konfiguracja", False) Then
-                    TextBox_Baza_KNF.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Konfiguracja", False))
+                    TextBox_Baza_KNF.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_Konfiguracja", False)
                 Else
                     TextBox_Baza_KNF.Text = "CDN_KNF_Konfiguracja"
                 End If
@@ -176,9 +175,9 @@ Public Class Form_Log_Serwer_flat
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_SQL_CommandTimeout", False) Then
                 ' The stored value must fit the NumericUpDown range of 0 to 99999, or setting
                 ' Value throws.
-                NumericUpDown1.Value = CDec(JK_Rejestry.Rejestr_Odczytaj("Serwer_SQL_CommandTimeout", False))
+                NumericUpDown1.Value = JK_Rejestry.Rejestr_Odczytaj("Serwer_SQL_CommandTimeout", False)
             Else
-                NumericUpDown1.Value = CDec("15")
+                NumericUpDown1.Value = 15
             End If
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Integrated_Security", False) Then
                 If JK_Rejestry.Rejestr_Odczytaj("Serwer_Integrated_Security", False) = True Then
@@ -190,12 +189,12 @@ Public Class Form_Log_Serwer_flat
                 RadioButton_NT.Checked = True
             End If
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_User", False) Then
-                TextBox_User.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_User", False))
+                TextBox_User.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_User", False)
             Else
                 TextBox_User.Text = ""
             End If
             If JK_Rejestry.Rejestr_Czy_jest("Serwer_Haslo", False) Then
-                TextBox_Haslo.Text = JK_Kr(CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Haslo", False)), False, "")
+                TextBox_Haslo.Text = JK_Kr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Haslo", False), False, "")
             Else
                 TextBox_Haslo.Text = ""
             End If
@@ -208,12 +207,12 @@ Public Class Form_Log_Serwer_flat
 
 
         If JK_Rejestry.Rejestr_Czy_jest("Serwer_WWW1", False) Then
-            TextBox_Aktualizacja.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_WWW1", False))
+            TextBox_Aktualizacja.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_WWW1", False)
         Else
             TextBox_Aktualizacja.Text = "ftp://ftp.updates-a.example/Aplikacje/"
         End If
         If JK_Rejestry.Rejestr_Czy_jest("Serwer_WWW3", False) Then
-            TextBox_Aktualizacja_Zapasowa.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_WWW3", False))
+            TextBox_Aktualizacja_Zapasowa.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_WWW3", False)
         Else
             TextBox_Aktualizacja_Zapasowa.Text = "ftp://ftp.updates-b.example/Aplikacje/"
         End If
@@ -231,7 +230,7 @@ Public Class Form_Log_Serwer_flat
         End If
 
         If JK_Rejestry.Rejestr_Czy_jest("Serwer_Lokalny", False) Then
-            TextBox_LL.Text = CStr(JK_Rejestry.Rejestr_Odczytaj("Serwer_Lokalny", False))
+            TextBox_LL.Text = JK_Rejestry.Rejestr_Odczytaj("Serwer_Lokalny", False)
         Else
             TextBox_LL.Text = "\\folder\JK_Nakladki"
         End If
@@ -288,8 +287,7 @@ Public Class Form_Log_Serwer_flat
         If _Czy_Jest_SQL Then
             ' Command() returns the whole argument string, so this matches only when "AUTOINSTALL"
             ' is the sole argument, with exactly that case.
-            Dim opcja As String = Microsoft.VisualBasic.Command()
-            If opcja = "AUTOINSTALL" Then
+            If Command() = "AUTOINSTALL" Then
                 Czy_Byly_DodatkoweParametry = True
                 ProgressBar1.Visible = True
                 ProgressBar1.Refresh()

@@ -34,8 +34,8 @@ Public Class Form_Poczta_SMTP_Ustawienia
         JK_Rejestry.Rejestr_Zapisz("SMTP_Wylaczone", CheckBox_ProstaWysylka.Checked, False)
         JK_Rejestry.Rejestr_Zapisz("SMTP_eMail", TextBox_eMail.Text.Trim, False)
         JK_Rejestry.Rejestr_Zapisz("SMTP_Login", TextBox_Login.Text.Trim, False)
-        ' The two JK_Kr calls here and in the read at 417 must stay paired, and the 10- and
-        ' 8-character timestamp formats must keep matching the offsets used at 418.
+        ' The two JK_Kr calls here and in the read in CheckBox_ProstaWysylka_CheckedChanged must
+        ' stay paired, and the 10- and 8-character timestamp formats must keep matching its offsets.
         JK_Rejestry.Rejestr_Zapisz("SMTP_Pass", JK_Kr(JK_Kr(Format(Now, "yyyy@MM=dd") & TextBox_Haslo.Text.Trim & Format(Now, "HH#mm@ss"), True, ""), True, ""), False)
         JK_Rejestry.Rejestr_Zapisz("SMTP_Host", TextBox_Host.Text.Trim, False)
         JK_Rejestry.Rejestr_Zapisz("Service Provider Name (SPN)", TextBox_SPN.Text.Trim, False)

@@ -74,20 +74,20 @@ Public Class Form_Poczta_SMTP_Ustawienia_flat
             CheckBox_SSL.Enabled = True
             NumericUpDown1.Enabled = True
             If Rejestr_Czy_jest("SMTP_eMail", False) = True Then
-                TextBox_eMail.Text = CStr(Rejestr_Odczytaj("SMTP_eMail", False))
+                TextBox_eMail.Text = Rejestr_Odczytaj("SMTP_eMail", False)
             Else
                 TextBox_eMail.Text = ""
             End If
 
             If Rejestr_Czy_jest("SMTP_Login", False) = True Then
-                TextBox_Login.Text = CStr(Rejestr_Odczytaj("SMTP_Login", False))
+                TextBox_Login.Text = Rejestr_Odczytaj("SMTP_Login", False)
             Else
                 TextBox_Login.Text = ""
             End If
 
             If Rejestr_Czy_jest("SMTP_Pass", False) = True Then
                 Dim s As String
-                s = JK_Kr(JK_Kr(CType(Rejestr_Odczytaj("SMTP_Pass", False), String), False, ""), False, "")
+                s = JK_Kr(JK_Kr(Rejestr_Odczytaj("SMTP_Pass", False), False, ""), False, "")
                 ' This drops the 10-character date prefix added on save. A decoded value shorter
                 ' than 18 characters makes the next line fail.
                 s = Mid(s, 11)
@@ -98,13 +98,13 @@ Public Class Form_Poczta_SMTP_Ustawienia_flat
             End If
 
             If Rejestr_Czy_jest("SMTP_Host", False) = True Then
-                TextBox_Host.Text = CStr(Rejestr_Odczytaj("SMTP_Host", False))
+                TextBox_Host.Text = Rejestr_Odczytaj("SMTP_Host", False)
             Else
                 TextBox_Host.Text = ""
             End If
 
             If Rejestr_Czy_jest("Service Provider Name (SPN)", False) = True Then
-                TextBox_SPN.Text = CStr(Rejestr_Odczytaj("Service Provider Name (SPN)", False))
+                TextBox_SPN.Text = Rejestr_Odczytaj("Service Provider Name (SPN)", False)
             Else
                 ' With no stored SPN, it is derived from the host just loaded above, so the host
                 ' must be read first. For example, host "mail.example" gives
@@ -129,7 +129,7 @@ Public Class Form_Poczta_SMTP_Ustawienia_flat
             If Rejestr_Czy_jest("SMTP_port", False) = True Then
                 ' The stored port must lie within 0 to 99999, the range of NumericUpDown1, or
                 ' setting Value throws.
-                NumericUpDown1.Value = CDec(Rejestr_Odczytaj("SMTP_port", False))
+                NumericUpDown1.Value = Rejestr_Odczytaj("SMTP_port", False)
             Else
                 NumericUpDown1.Value = 25
             End If

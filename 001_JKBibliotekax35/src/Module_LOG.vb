@@ -42,11 +42,11 @@ Public Module Module_LOG
             End Try
             If Not JK_Rejestry.Rejestr_Czy_jest("Ścieżka do plików LOG", False) Then
                 ' Opened in append mode, so reopening on the same day keeps earlier lines.
-                writeFileLOG = New StreamWriter(JK_LastChar(My.Application.Info.DirectoryPath, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log".ToString, True)
+                writeFileLOG = New StreamWriter(JK_LastChar(My.Application.Info.DirectoryPath, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log", True)
             ElseIf JK_Rejestry.Rejestr_Odczytaj("Ścieżka do plików LOG", False).ToString.Trim = "" Then
-                writeFileLOG = New StreamWriter(JK_LastChar(My.Application.Info.DirectoryPath, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log".ToString, True)
+                writeFileLOG = New StreamWriter(JK_LastChar(My.Application.Info.DirectoryPath, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log", True)
             Else
-                writeFileLOG = New StreamWriter(JK_LastChar(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do plików LOG", False).ToString, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log".ToString, True)
+                writeFileLOG = New StreamWriter(JK_LastChar(JK_Rejestry.Rejestr_Odczytaj("Ścieżka do plików LOG", False).ToString, "\") & My.Application.Info.AssemblyName & "_" & Format(Now, "yyyy_MM_dd") & ".log", True)
             End If
             ' Store the day so later calls reuse the open writer until the date changes.
             writeFileLOG_Data = Format(Now, "yyyy-MM-dd")

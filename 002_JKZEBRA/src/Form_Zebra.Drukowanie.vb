@@ -279,7 +279,7 @@ Partial Public Class Form_Zebra
                                     For Each dtr As DataRow In ATRS_dt.Rows
                                         '@@T_ATR_IDD_ATR_T@@
                                         '@@E_ATR_JMS_ATR_E@@
-                                        wz_ = CStr(wz_.Replace("@@T_ATR_" & dtr("DeA_Kod") & "_ATR_T@@", dtr!TwA_WartoscTxt))
+                                        wz_ = wz_.Replace("@@T_ATR_" & dtr("DeA_Kod") & "_ATR_T@@", dtr!TwA_WartoscTxt)
                                     Next
 
                                     ' Attribute tags left unfilled, for attributes the product
@@ -309,7 +309,7 @@ Partial Public Class Form_Zebra
                                     For Each dtr As DataRow In ATRS_dt.Rows
                                         '@@T_ATR_IDD_ATR_T@@
                                         '@@E_ATR_JMS_ATR_E@@
-                                        wz_ = CStr(wz_.Replace("@@E_ATR_" & dtr("DeA_Kod") & "_ATR_E@@", dtr!TrA_Wartosc))
+                                        wz_ = wz_.Replace("@@E_ATR_" & dtr("DeA_Kod") & "_ATR_E@@", dtr!TrA_Wartosc)
                                     Next
 
                                     ' This is the same clean-up as above, for element attribute

@@ -67,8 +67,6 @@ Partial Public Class Form_Zebra
 
         demo = _Czy_Wersja_Demo
 
-        Dim pom_licz As Integer = 0
-
         ' The licence version sets how many active databases are listed: 0 lists one, a positive N
         ' lists N, and a negative value lists all.
         Dim pom_tabela As DataTable = Tabela_Select(IIf(_Licencja_WersjaNr = 0, " top (1) ", _

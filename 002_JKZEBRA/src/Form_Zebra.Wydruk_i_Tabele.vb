@@ -69,7 +69,7 @@ Partial Public Class Form_Zebra
 
             ' Reads only the output of the last started process. If no process was started, the
             ' call throws, and the Catch below ignores that like any other error here.
-            Dim returnString As String = exe.StandardOutput.ReadToEnd()
+            exe.StandardOutput.ReadToEnd()
             exe.Dispose()
 
         Catch ex As Exception
@@ -106,7 +106,7 @@ Partial Public Class Form_Zebra
             DGV_Elem.DataSource = Nothing
             DGV_Elem.ClearSelection()
 
-            DGV_Dok.DataSource = Tabela_Select(("trn_trnid, trn_numerpelny, TrN_DataDok"), "cdn.tranag", _where, "", False, 0)
+            DGV_Dok.DataSource = Tabela_Select("trn_trnid, trn_numerpelny, TrN_DataDok", "cdn.tranag", _where, "", False, 0)
             DGV_Dok.ClearSelection()
 
             ' Re-applies the stored sort column. Any direction other than "Descending" sorts
@@ -133,7 +133,7 @@ Partial Public Class Form_Zebra
                 Dim _where As String = ""
                 Dim _order As String = "CDN.TraElem.TrE_Lp"
 
-                If ((Rejestr_Odczytaj("Kod EAN z atrybutu", False)).ToString.ToUpper.Trim = "TAK") Then
+                If (Rejestr_Odczytaj("Kod EAN z atrybutu", False).ToString.ToUpper.Trim = "TAK") Then
                     ' Net from gross is value - value*rate/(100+rate), for example 123.00 at 23
                     ' gives 123 - 23 = 100.00. Gross from net is value*(1+rate/100), for example
                     ' 100.00 at 23 gives 123.00. Type 1 takes the stored value as net, and type 2
@@ -157,7 +157,7 @@ Partial Public Class Form_Zebra
                     ' The filter on DeA_Kod drops items where the outer join found no such
                     ' attribute, so only items carrying the configured EAN attribute are listed.
                     ' DfC_Nazwa is matched with LIKE, so the setting may contain % wildcards.
-                    _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & (Rejestr_Odczytaj("Cena do wydruku", False)).ToString.Trim().Replace("'", "''") & "') and TrE_TrNId=" & DGV_Dok.SelectedRows(0).Cells("DGV_DokumentID").Value & " and CDN.DefAtrybuty.DeA_Kod = '" & (Rejestr_Odczytaj("Atrybut z kodem EAN", False)).ToString.Trim.ToUpper.Replace("'", "''") & "'"
+                    _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & Rejestr_Odczytaj("Cena do wydruku", False).ToString.Trim().Replace("'", "''") & "') and TrE_TrNId=" & DGV_Dok.SelectedRows(0).Cells("DGV_DokumentID").Value & " and CDN.DefAtrybuty.DeA_Kod = '" & Rejestr_Odczytaj("Atrybut z kodem EAN", False).ToString.Trim.ToUpper.Replace("'", "''") & "'"
                 Else
                     _kolumny = "TwG_Kod as Grupa, (CASE WHEN TwC_Typ = 1 THEN TwC_Wartosc ELSE ROUND(TwC_Wartosc - TwC_Wartosc * TrE_Stawka / (100.0 + TrE_Stawka), 2) END) AS TwC_WartoscN, " &
                                "(CASE WHEN TwC_Typ = 2 THEN TwC_Wartosc ELSE ROUND(TwC_Wartosc * (1 + + TrE_Stawka / 100.00), 2) END) AS TwC_WartoscB, " &
@@ -171,18 +171,18 @@ Partial Public Class Form_Zebra
                            "LEFT OUTER JOIN CDN.TwrCeny ON CDN.TraElem.TrE_TwrId = CDN.TwrCeny.TwC_TwrID " &
                            "LEFT OUTER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp "
 
-                    _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & (Rejestr_Odczytaj("Cena do wydruku", False)).ToString.Trim().Replace("'", "''") & "') and TrE_TrNId=" & DGV_Dok.SelectedRows(0).Cells("DGV_DokumentID").Value
+                    _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & Rejestr_Odczytaj("Cena do wydruku", False).ToString.Trim().Replace("'", "''") & "') and TrE_TrNId=" & DGV_Dok.SelectedRows(0).Cells("DGV_DokumentID").Value
                 End If
 
 
                 ' cena2 takes the first price from the named extra price list. It is NULL when the
                 ' item has none there. The column header shows which list was used.
-                If ((Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim <> "") Then
+                If (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim <> "") Then
                     _kolumny = _kolumny & " , (SELECT top(1) tce.TwC_Wartosc" &
                                           " FROM CDN.DefCeny as dce INNER JOIN CDN.TwrCeny as tce ON dce.DfC_Lp = tce.TwC_TwCNumer" &
-                                          " WHERE (tce.TwC_TwrID = tre_twrid) AND (dce.DfC_Nazwa = N'" & (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim.Replace("'", "''") & "')  ) as cena2 "
+                                          " WHERE (tce.TwC_TwrID = tre_twrid) AND (dce.DfC_Nazwa = N'" & Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim.Replace("'", "''") & "')  ) as cena2 "
 
-                    Me.DGV_Elem_Cena2.HeaderText = "C.cennik. " & (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim
+                    Me.DGV_Elem_Cena2.HeaderText = "C.cennik. " & Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim
                 Else
                     Me.DGV_Elem_Cena2.HeaderText = "C.cennik. nie ustawiona"
                 End If
@@ -229,7 +229,7 @@ Partial Public Class Form_Zebra
                                     "LEFT OUTER JOIN CDN.TwrCeny ON CDN.Towary.Twr_TwrId = CDN.TwrCeny.TwC_TwrID " &
                                     "LEFT OUTER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp "
 
-                _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & (Rejestr_Odczytaj("Cena do wydruku", False)).ToString.Trim().Replace("'", "''") & "') "
+                _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & Rejestr_Odczytaj("Cena do wydruku", False).ToString.Trim().Replace("'", "''") & "') "
             Else
                 _kolumny = "TwG_Kod as Grupa, (CASE WHEN TwC_Typ = 1 THEN TwC_Wartosc ELSE ROUND(TwC_Wartosc - TwC_Wartosc * Twr_Stawka / (100.0 + Twr_Stawka), 2) END) AS TwC_WartoscN, " &
                                "(CASE WHEN TwC_Typ = 2 THEN TwC_Wartosc ELSE ROUND(TwC_Wartosc * (1 +  Twr_Stawka / 100.00), 2) END) AS TwC_WartoscB, " &
@@ -241,15 +241,15 @@ Partial Public Class Form_Zebra
                                    "LEFT OUTER JOIN CDN.TwrCeny ON CDN.Towary.Twr_TwrId = CDN.TwrCeny.TwC_TwrID " &
                                    "LEFT OUTER JOIN CDN.DefCeny ON CDN.TwrCeny.TwC_TwCNumer = CDN.DefCeny.DfC_Lp "
 
-                _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & (Rejestr_Odczytaj("Cena do wydruku", False)).ToString.Trim().Replace("'", "''") & "') "
+                _where = "(CDN.DefCeny.DfC_Nazwa LIKE '" & Rejestr_Odczytaj("Cena do wydruku", False).ToString.Trim().Replace("'", "''") & "') "
             End If
 
-            If ((Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim <> "") Then
+            If (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim <> "") Then
                 _kolumny = _kolumny & " , (SELECT top(1) tce.TwC_Wartosc" &
                                        " FROM CDN.DefCeny as dce INNER JOIN CDN.TwrCeny as tce ON dce.DfC_Lp = tce.TwC_TwCNumer" &
-                                       " WHERE (tce.TwC_TwrID = Twr_TwrID) AND (dce.DfC_Nazwa = N'" & (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim.Replace("'", "''") & "')  ) as cena2 "
+                                       " WHERE (tce.TwC_TwrID = Twr_TwrID) AND (dce.DfC_Nazwa = N'" & Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim.Replace("'", "''") & "')  ) as cena2 "
 
-                Me.DGV_Elem_Cena2.HeaderText = "C.cennik. " & (Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False)).ToString.Trim
+                Me.DGV_Elem_Cena2.HeaderText = "C.cennik. " & Rejestr_Odczytaj("Cena do wydruku (dodatkowa - z cennika)", False).ToString.Trim
             Else
                 Me.DGV_Elem_Cena2.HeaderText = "C.cennik. nie ustawiona"
             End If
