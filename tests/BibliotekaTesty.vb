@@ -1,4 +1,4 @@
-''' <summary>Jobs L1-L12 of the library, and the rules they rest on.</summary>
+''' <summary>The library's dialogs and modules, and the rules they rest on.</summary>
 Public Class BibliotekaTesty
 
     Public Sub New()
@@ -103,7 +103,7 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L1_Form_Log_Serwer_zapisuje_co_potem_pokazuje()
+    Public Sub Form_Log_Serwer_zapisuje_co_potem_pokazuje()
         SerwerSQL()
         DGV_Par_Dodatkowe = New ArrayList From {New String() {"Cena do wydruku", "Detaliczna"}}
         UI(Sub()
@@ -146,7 +146,7 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L2_Form_Log_Serwer_flat_przelacza_WWW_i_lokalna()
+    Public Sub Form_Log_Serwer_flat_przelacza_WWW_i_lokalna()
         _Czy_Jest_SQL = False
         UI(Sub()
                Using f As New Form_Log_Serwer_flat
@@ -175,14 +175,14 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L3_Form_Poczta_SMTP_Ustawienia_zapis_i_odczyt()
+    Public Sub Form_Poczta_SMTP_Ustawienia_zapis_i_odczyt()
         Port = 2525
         UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         UI(Sub() Sprawdz_Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
     End Sub
 
     <Fact>
-    Public Sub L4_Form_Poczta_SMTP_Ustawienia_flat_zapis_i_odczyt()
+    Public Sub Form_Poczta_SMTP_Ustawienia_flat_zapis_i_odczyt()
         Port = 2526
         UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia_flat))
         UI(Sub() Sprawdz_Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia_flat))
@@ -190,7 +190,7 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L5_Form_Autor_pokazuje_demo_i_pamieta_przeczytanie()
+    Public Sub Form_Autor_pokazuje_demo_i_pamieta_przeczytanie()
         JK_Licencja_HASP("123", "1234563218", "Firma", "2099-12-31", "2099-12-31", "PRO", 99)
         UI(Sub()
                Using f As New Form_Autor
@@ -243,17 +243,17 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L6_Form_Status_flat_bez_SQL()
+    Public Sub Form_Status_flat_bez_SQL()
         Status(False)
     End Sub
 
     <Fact>
-    Public Sub L6_Form_Status_flat_z_SQL()
+    Public Sub Form_Status_flat_z_SQL()
         Status(True)
     End Sub
 
     <Fact>
-    Public Sub L7_Module_LOG_pisze_do_ustawionego_folderu()
+    Public Sub Module_LOG_pisze_do_ustawionego_folderu()
         Dim _Folder As String = Folder()
         LOG_Zamknij_Plik()
         LOG_Ustaw_Sciezke_Do_Pliku(_Folder)
@@ -265,7 +265,7 @@ Public Class BibliotekaTesty
     End Sub
 
     <Fact>
-    Public Sub L9_Ustal_Connection_laczy_tworzy_tabele_i_zostaje_w_demo()
+    Public Sub Ustal_Connection_laczy_tworzy_tabele_i_zostaje_w_demo()
         SerwerSQL()
         Konfiguracja()
         Dim _Forma As New Form

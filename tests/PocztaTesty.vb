@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
 
-''' <summary>Job L12 (and the mail of L5/L6): mail through the SMTP settings of Form_Poczta_SMTP_Ustawienia.</summary>
+''' <summary>Mail through the SMTP settings of Form_Poczta_SMTP_Ustawienia, also from the status window.</summary>
 Public Class PocztaTesty
 
     ''' <summary>What the small SMTP listener of the test received.</summary>
@@ -74,7 +74,7 @@ Public Class PocztaTesty
     End Sub
 
     <Fact>
-    Public Sub L12_poczta_przez_zapisane_ustawienia_SMTP()
+    Public Sub Poczta_przez_zapisane_ustawienia_SMTP()
         Sluchacz()
         UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         UI(Sub() JK_Wyslij_Poczte("odbiorca@example.com", "Temat próby", "Pierwsza linia" & JK_Poczta_CrLF() & "druga", True))
@@ -87,7 +87,7 @@ Public Class PocztaTesty
     End Sub
 
     <Fact>
-    Public Sub L6_status_wysylany_poczta()
+    Public Sub Status_wysylany_poczta()
         Sluchacz()
         UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         _Czy_Jest_SQL = False
@@ -105,7 +105,7 @@ Public Class PocztaTesty
     End Sub
 
     <Fact>
-    Public Sub L12_odmowa_polaczenia_konczy_sie_komunikatem()
+    Public Sub Odmowa_polaczenia_konczy_sie_komunikatem()
         Sluchacz().Stop()
         UI(Sub() Ustawienia_SMTP(New Form_Poczta_SMTP_Ustawienia))
         UI(Sub() JK_Wyslij_Poczte("odbiorca@example.com", "Temat", "Treść", True))

@@ -1,6 +1,6 @@
 Imports JK_ZEBRA
 
-''' <summary>Jobs Z1-Z10 of JKZEBRA, through Form_Zebra as the program starts it.</summary>
+''' <summary>JKZEBRA, through Form_Zebra as the program starts it.</summary>
 Public Class ZebraTesty
     Implements IDisposable
 
@@ -44,7 +44,7 @@ Public Class ZebraTesty
     End Function
 
     <Fact>
-    Public Sub Z1_pierwszy_start_po_ustawieniach_laczy_i_wczytuje_listy()
+    Public Sub Pierwszy_start_po_ustawieniach_laczy_i_wczytuje_listy()
         Wyczysc()
         Dim _Etykiety As String = Folder()
         Dialog = Function(f)
@@ -80,7 +80,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z1_zle_haslo_i_anulowanie_konczy_start()
+    Public Sub Zle_haslo_i_anulowanie_konczy_start()
         Rejestr_Zapisz("Serwer_Haslo", JK_Kr("zle", True, ""))
         Dim _Otwarty As Integer = 0
         Dialog = Function(f)
@@ -96,7 +96,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z1_AUTOINSTALL_po_nowej_wersji_zapisuje_ustawienia_i_konczy()
+    Public Sub AUTOINSTALL_po_nowej_wersji_zapisuje_ustawienia_i_konczy()
         ' An older stored version opens the settings dialog, which AUTOINSTALL tests and saves alone.
         Rejestr_Zapisz("Wersja", "0.0.0.1")
         Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\JK\JKBibliotekax35", True).DeleteValue("Czy ogonki")
@@ -110,7 +110,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z2_typ_dokumentu_i_wyszukiwanie()
+    Public Sub Typ_dokumentu_i_wyszukiwanie()
         Start()
         Assert.Equal({"PZ/1/2025", "PZ/2/2025"}, Kolumna(_Forma.DGV_Dok, "DGV_Dokument"))
         UI(Sub() K(Of RadioButton)("RB_WZ").Checked = True)
@@ -131,7 +131,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z3_pozycje_dokumentu_z_cenami_i_iloscia_etykiet()
+    Public Sub Pozycje_dokumentu_z_cenami_i_iloscia_etykiet()
         Start()
         Wybierz_Dokument(0)
         Dim s As DataGridView = _Forma.DGV_Elem
@@ -147,7 +147,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z3_kod_EAN_z_atrybutu()
+    Public Sub Kod_EAN_z_atrybutu()
         Rejestr_Zapisz("Kod EAN z atrybutu", "Tak")
         Start()
         Wybierz_Dokument(0)
@@ -156,7 +156,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z4_cennik_ze_stanem_magazynu()
+    Public Sub Cennik_ze_stanem_magazynu()
         Start()
         UI(Sub()
                K(Of RadioButton)("RB_Cennik").Checked = True
@@ -169,7 +169,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z5_filtr_pozycji_i_jego_kasowanie()
+    Public Sub Filtr_pozycji_i_jego_kasowanie()
         Start()
         Wybierz_Dokument(0)
         UI(Sub()
@@ -188,7 +188,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z6_wydruk_dokumentu_z_tagami_w_demo()
+    Public Sub Wydruk_dokumentu_z_tagami_w_demo()
         Start()
         Wybierz_Dokument(0)
         UI(Sub() _Forma.Button_Drukuj.PerformClick())
@@ -218,7 +218,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z6_ogonki_atrybuty_i_limit_kopii_w_cenniku()
+    Public Sub Ogonki_atrybuty_i_limit_kopii_w_cenniku()
         Rejestr_Zapisz("Czy ogonki", "Tak")
         Directory.CreateDirectory(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1"))
         File.WriteAllText(Path.Combine(Rejestr_Odczytaj("Ścieżka do etykiet"), "Firma1", "JK_ZEBRA.txt"), "@@n@@|@@T_ATR_KRAJ_ATR_T@@|@@T_ATR_BRAK_ATR_T@@|@@T_ATR_WAZNOSC_ATR_T@@|@@sww@@ zł#")
@@ -244,7 +244,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z6_za_dlugi_wyraz_i_brak_wzoru()
+    Public Sub Za_dlugi_wyraz_i_brak_wzoru()
         Rejestr_Zapisz("Ile znaków w lini", "5")
         Start()
         Wybierz_Dokument(0)
@@ -274,7 +274,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z7_zla_liczba_parametrow_wiersza_polecen()
+    Public Sub Zla_liczba_parametrow_wiersza_polecen()
         Start()
         Assert.Contains(Komunikaty, Function(k) k.Contains("Błędna ilość parametrów wejściowych!"))
     End Sub
@@ -292,7 +292,7 @@ Public Class ZebraTesty
     End Function
 
     <Fact>
-    Public Sub Z7_wiersz_polecen_drukuje_dokument_i_konczy()
+    Public Sub Wiersz_polecen_drukuje_dokument_i_konczy()
         Dim _Proces As Process = Program("Firma1 JK_ZEBRA.txt 1")
         Assert.True(_Proces.WaitForExit(60000))
         Dim _Wydruk As String = Drukarka()
@@ -301,7 +301,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z8_zmiana_firmy_laczy_z_jej_baza()
+    Public Sub Zmiana_firmy_laczy_z_jej_baza()
         Konfiguracja("CDN_Firma2")
         Start()
         Assert.Equal("CDN_Firma1", Rejestr_Odczytaj("Serwer_Baza"))
@@ -320,7 +320,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z9_sortowanie_zostaje_po_odswiezeniu()
+    Public Sub Sortowanie_zostaje_po_odswiezeniu()
         Start()
         UI(Sub()
                _Forma.DGV_Dok.Sort(_Forma.DGV_Dok.Columns("DGV_Dokument"), ComponentModel.ListSortDirection.Descending)
@@ -331,7 +331,7 @@ Public Class ZebraTesty
     End Sub
 
     <Fact>
-    Public Sub Z10_przycisk_konfiguracji_otwiera_ustawienia()
+    Public Sub Przycisk_konfiguracji_otwiera_ustawienia()
         Start()
         Dim _Otwarty As Boolean = False
         Dialog = Function(f)
